@@ -15,3 +15,9 @@ Module AppGlobals
         EmailSender = 3
     End Enum
 End Module
+
+''' <summary>
+''' The session state AppGlobals keeps a field of; nothing in this version reads or fills it.
+''' </summary>
+Friend Class SessionState
+End Class

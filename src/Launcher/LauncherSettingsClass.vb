@@ -14,11 +14,11 @@ Namespace Launcher
     ''' </summary>
     <Runtime.Serialization.DataContractAttribute([Namespace]:="Z")>
     Public Class LauncherSettingsClass
-        Public Property Login As String
-        Public Property Password As String
-        Public Property LicensesThisPC As List(Of common.AccountReplyClass.LicenseClass)
-        Public Property HWID As String
-        Public Property ComputerName As String
+        <Runtime.Serialization.DataMember> Public Property Login As String
+        <Runtime.Serialization.DataMember> Public Property Password As String
+        <Runtime.Serialization.DataMember> Public Property LicensesThisPC As List(Of common.AccountReplyClass.LicenseClass)
+        <Runtime.Serialization.DataMember> Public Property HWID As String
+        <Runtime.Serialization.DataMember> Public Property ComputerName As String
     End Class
 
 

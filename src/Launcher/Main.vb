@@ -200,7 +200,8 @@ Module Module1
                     ' Application.Run blocks until the main window closes; the splash closes
                     ' itself once that window reports it has finished loading.
                     Application.Run(New FrmMain)
-                    Exit Do
+                    ' Change account clears the login, so the loop asks for one again.
+                    If Settings1.Login <> "" Then Exit Do
                 Else
                     If frmSplashInstance IsNot Nothing AndAlso frmSplashInstance.InvokeRequired Then
                         ' The splash belongs to the task's thread, so it is disposed through
@@ -225,6 +226,57 @@ Module Module1
             Log.Write("Closing")
         End Using
     End Sub
+    ''' <summary>
+    ''' The launcher's folder under the user's application data.
+    ''' </summary>
+    Public Function GetAppDataPath() As String
+        Return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\ZalveNo Launcher"
+    End Function
+
+    ''' <summary>
+    ''' Reads Settings1 from settings.xml; a missing or broken file leaves the defaults.
+    ''' </summary>
+    Public Sub LoadSettings()
+        Try
+            Using fs As New IO.FileStream(GetAppDataPath() & "\settings.xml", IO.FileMode.Open)
+                Settings1 = New Runtime.Serialization.DataContractSerializer(GetType(LauncherSettingsClass)).ReadObject(fs)
+            End Using
+        Catch ex As Exception
+            If Log IsNot Nothing Then Log.Write("LoadSettings: " & ex.Message)
+        End Try
+    End Sub
+
+    Public Sub SaveSettings()
+        Try
+            Using fs As New IO.FileStream(GetAppDataPath() & "\settings.xml", IO.FileMode.Create)
+                Dim s As New Runtime.Serialization.DataContractSerializer(GetType(LauncherSettingsClass))
+                s.WriteObject(fs, Settings1)
+            End Using
+        Catch ex As Exception
+            If Log IsNot Nothing Then Log.Write("SaveSettings: " & ex.Message)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' This PC's name, and its hardware ID: a hash of the machine's name, processor count and
+    ''' operating system.
+    ''' </summary>
+    Public Sub PrepareHardwareID()
+        Settings1.ComputerName = Environment.MachineName
+        Using sha As Security.Cryptography.SHA256 = Security.Cryptography.SHA256.Create()
+            Dim b = sha.ComputeHash(Text.Encoding.UTF8.GetBytes(Environment.MachineName & "|" & Environment.ProcessorCount & "|" & Environment.OSVersion.VersionString))
+            Settings1.HWID = BitConverter.ToString(b, 0, 8).Replace("-", "")
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the account's licences that are activated on this PC (by hardware ID).
+    ''' </summary>
+    Public Sub LoadLicensesThisPC()
+        LoadingStatus.LoadLicensesAttempt += 1
+        Settings1.LicensesThisPC = LoadLicenseInfo().Where(Function(m) m.ComputerHWID = Settings1.HWID).ToList()
+    End Sub
+
     Public Sub ApplyTheme(frm As Telerik.WinControls.UI.RadForm)
         Telerik.WinControls.ThemeResolutionService.ApplyThemeToControlTree(frm, "FluentMy")
     End Sub
