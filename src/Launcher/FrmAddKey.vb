@@ -74,9 +74,10 @@ Public Class FrmAddKey
         Next
         MsgBox(Translations.GetText("ActivatedKeys", -1) & " " & lCount, MsgBoxStyle.Information)
         ' The input is cleared only after at least one success, and then all of it goes, including
-        ' keys that failed.
+        ' keys that failed; the dialog then closes with OK, so the licences window reloads its list.
         If lCount > 0 Then
             txtKeys.Text = ""
+            DialogResult = DialogResult.OK
         End If
     End Sub
 
