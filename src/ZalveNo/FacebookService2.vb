@@ -8,6 +8,7 @@ Public Enum _TypeFacebookContact2
     TypeGroup = 1
     TypeUser = 2
     TypePost = 3
+    None = -1
 End Enum
 
 ''' <summary>

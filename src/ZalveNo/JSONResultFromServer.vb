@@ -1,6 +1,6 @@
 Namespace ZalveNo
 ''' <summary>
-''' With no explicit values, the members number 0 to 10 in declaration order. TypeFreeLicense is 0,
+''' With no explicit values, the members number 0 to 12 in declaration order. TypeFreeLicense is 0,
 ''' the value of an unset variable. Inserting a member would renumber every member after it.
 ''' </summary>
 Public Enum _LicenseType
@@ -15,6 +15,8 @@ Public Enum _LicenseType
     BasicBusiness
     UltimatePersonal
     UltimateBusiness
+    TypeTrialLicense = TypeFreeLicense
+    TypeUnregistered
 End Enum
 
 Public Enum _URLType

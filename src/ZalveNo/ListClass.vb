@@ -63,6 +63,15 @@ Namespace ZalveNo
                 Return CounterNotFound
             End Get
         End Property
+
+        ''' <summary>
+        ''' The queue GUID of the row, which is kept in ItemName.
+        ''' </summary>
+        Public ReadOnly Property Guid As String
+            Get
+                Return ItemName
+            End Get
+        End Property
     End Class
 
     ''' <summary>
@@ -293,6 +302,26 @@ Namespace ZalveNo
                     ColTypeSearch = "user"
             End Select
         End Sub
+
+        ''' <summary>
+        ''' The found value (ColEmail), the digits key of a phone (ColCachePhone) and the source
+        ''' URL (ColURL), under the names the duplicate checks use.
+        ''' </summary>
+        Public ReadOnly Property Email As String
+            Get
+                Return ColEmail
+            End Get
+        End Property
+        Public ReadOnly Property Email_Phone As String
+            Get
+                Return ColCachePhone
+            End Get
+        End Property
+        Public ReadOnly Property URL As String
+            Get
+                Return ColURL
+            End Get
+        End Property
 
     End Class
 

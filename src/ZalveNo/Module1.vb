@@ -110,7 +110,7 @@ Partial Module Module1
 
         ' Runs the whole application under an impersonation of the current Windows identity. The
         ' Using block reverts it when Main returns.
-        Using identity = Security.Principal.WindowsIdentity.GetCurrent().Impersonate()
+        Using identity = System.Security.Principal.WindowsIdentity.GetCurrent().Impersonate()
             Try
                 ' A failure to create the folder is swallowed, so later code cannot rely on the
                 ' folder existing.

@@ -383,72 +383,73 @@ Partial Public Class frmMain
     End Function
 
 
-    ''' <summary>
-    ''' Drains Module1.addlinetoqueue2 the same way DoQueueUpdate drains its buffer, but without the
-    ''' map-link rewrite or the domain column, and hands each batch to DoUpdateDomains2. It starts
-    ''' draining at once, and an exception ends the loop and the function with no further delay.
-    ''' </summary>
-    Public Async Function DoUpdateDomains() As Task
-
-        Try
-
-            Do
-
-                Dim lastqueuecount As Int64 = 0
-
-                Dim mylistLI As List(Of ListViewItem)
-                mylistLI = New List(Of ListViewItem)
-
-                SyncLock Module1.addlinetoqueue2
-
-                    For Each q As sQueueList In Module1.addlinetoqueue2
-
-                        If q Is Nothing Then Continue For
-
-                        Dim itmx As New ListViewItem
-                        itmx.Text = q.Text
-                        itmx.ImageIndex = q.ImageKeyIndex
-                        itmx.Name = q.ItemName
-                        ' Only five subitems are added, at indexes 1 to 5, one fewer than in
-                        ' DoQueueUpdate's rows.
-                        itmx.SubItems.Add(q.Subitem1)
-                        itmx.SubItems.Add(q.Subitem2)
-                        itmx.SubItems.Add(q.Subitem3)
-                        itmx.SubItems.Add(q.Subitem4)
-                        itmx.SubItems.Add(q.Subitem5)
-
-                        lastqueuecount += 1
-
-                        mylistLI.Add(itmx)
-
-                    Next
-
-                    addlinetoqueue2.Clear()
-                    System.GC.Collect()
-                    System.GC.WaitForPendingFinalizers()
-                    System.GC.Collect()
-
-                End SyncLock
-
-                If mylistLI IsNot Nothing Then
-                    If mylistLI.Count > 0 Then
-                        Await Task.Factory.StartNew(Sub()
-                                                        DoUpdateDomains2(mylistLI)
-                                                        mylistLI = Nothing
-                                                        ' The 100 ms sleep runs on the pool thread before
-                                                        ' the awaited task completes, so the next drain
-                                                        ' waits at least that long after each non-empty
-                                                        ' batch. After an empty drain there is no pause.
-                                                        Threading.Thread.Sleep(100)
-                                                    End Sub)
-                    End If
-                End If
-
-            Loop
-
-        Catch : End Try
-
-    End Function
+    ' Repeated member: frmMain.17.vb holds the DoUpdateDomains in use; this copy is kept as a comment.
+'    ''' <summary>
+'    ''' Drains Module1.addlinetoqueue2 the same way DoQueueUpdate drains its buffer, but without the
+'    ''' map-link rewrite or the domain column, and hands each batch to DoUpdateDomains2. It starts
+'    ''' draining at once, and an exception ends the loop and the function with no further delay.
+'    ''' </summary>
+'    Public Async Function DoUpdateDomains() As Task
+'
+'        Try
+'
+'            Do
+'
+'                Dim lastqueuecount As Int64 = 0
+'
+'                Dim mylistLI As List(Of ListViewItem)
+'                mylistLI = New List(Of ListViewItem)
+'
+'                SyncLock Module1.addlinetoqueue2
+'
+'                    For Each q As sQueueList In Module1.addlinetoqueue2
+'
+'                        If q Is Nothing Then Continue For
+'
+'                        Dim itmx As New ListViewItem
+'                        itmx.Text = q.Text
+'                        itmx.ImageIndex = q.ImageKeyIndex
+'                        itmx.Name = q.ItemName
+'                        ' Only five subitems are added, at indexes 1 to 5, one fewer than in
+'                        ' DoQueueUpdate's rows.
+'                        itmx.SubItems.Add(q.Subitem1)
+'                        itmx.SubItems.Add(q.Subitem2)
+'                        itmx.SubItems.Add(q.Subitem3)
+'                        itmx.SubItems.Add(q.Subitem4)
+'                        itmx.SubItems.Add(q.Subitem5)
+'
+'                        lastqueuecount += 1
+'
+'                        mylistLI.Add(itmx)
+'
+'                    Next
+'
+'                    addlinetoqueue2.Clear()
+'                    System.GC.Collect()
+'                    System.GC.WaitForPendingFinalizers()
+'                    System.GC.Collect()
+'
+'                End SyncLock
+'
+'                If mylistLI IsNot Nothing Then
+'                    If mylistLI.Count > 0 Then
+'                        Await Task.Factory.StartNew(Sub()
+'                                                        DoUpdateDomains2(mylistLI)
+'                                                        mylistLI = Nothing
+'                                                        ' The 100 ms sleep runs on the pool thread before
+'                                                        ' the awaited task completes, so the next drain
+'                                                        ' waits at least that long after each non-empty
+'                                                        ' batch. After an empty drain there is no pause.
+'                                                        Threading.Thread.Sleep(100)
+'                                                    End Sub)
+'                    End If
+'                End If
+'
+'            Loop
+'
+'        Catch : End Try
+'
+'    End Function
 
 End Class
 End Namespace

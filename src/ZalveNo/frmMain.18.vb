@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
     Private Delegate Sub DoUpdateThreadsDelegate()
 
-    Private Delegate Sub EnableDisableDelegate(ByVal sValue As Boolean)
+    ' EnableDisableDelegate stands in frmMain.8.vb.
 
     Private Delegate Sub EnableTimerUpdateDelegate()
 

@@ -173,7 +173,8 @@ again6:
                                     ' against ThreadsNum.
                                     If FileNowProcessing = False Then
                                         FileNowProcessing = True
-                                        Task.Run(AddressOf ReadEmailsFromFiles)
+                                        Dim fileTOQ As sToq = tt
+                                        Task.Run(Function() ReadEmailsFromFiles(fileTOQ))
                                         TOQ.Remove(tt)
                                     End If
                                     Exit For

@@ -312,7 +312,7 @@ Partial Public Class frmMain
                                             If Not FC.FacebookID = "" Then
                                                 ' The last character of the extracted text is always
                                                 ' dropped.
-                                                FC.FacebookID = Left(FC.FacebookID, Len(FC.FacebookID) - 1)
+                                                FC.FacebookID = Strings.Left(FC.FacebookID, Len(FC.FacebookID) - 1)
                                             End If
                                         Else
                                             ' For a content such as "0;
@@ -331,12 +331,12 @@ Partial Public Class frmMain
                                     Else
                                         FC.FacebookID = GetBetween(v, "URL=/profile.php?id", "&amp;")
                                         If Not FC.FacebookID = "" Then
-                                            FC.FacebookID = Left(FC.FacebookID, Len(FC.FacebookID) - 1)
+                                            FC.FacebookID = Strings.Left(FC.FacebookID, Len(FC.FacebookID) - 1)
                                         End If
                                     End If
 
                                     ' A trailing slash left on the ID by any branch is removed.
-                                    If Right(FC.FacebookID, 1) = "/" Then
+                                    If Strings.Right(FC.FacebookID, 1) = "/" Then
                                         FC.FacebookID = Mid(FC.FacebookID, 1, Len(FC.FacebookID) - 1)
                                     End If
                                 End If

@@ -247,9 +247,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, ".search.yahoo.")
                                 If ypos <> 0 Then
                                     ypos += 14
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2, Value, "/RK=")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2), Value, "/RK=")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -306,9 +306,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, ".search.bing.")
                                 If ypos <> 0 Then
                                     ypos += 14
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2, Value, "/RK=")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2), Value, "/RK=")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -339,9 +339,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, ".search.bing.")
                                 If ypos <> 0 Then
                                     ypos += 14
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2, Value, "/RK=")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2), Value, "/RK=")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -372,9 +372,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, ".search.bing.")
                                 If ypos <> 0 Then
                                     ypos += 14
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2, Value, "/RK=")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2), Value, "/RK=")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -477,9 +477,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, "search.aol.com")
                                 If ypos <> 0 Then
                                     ypos += 14
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2, Value, "/RK=")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2), Value, "/RK=")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -539,13 +539,13 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, "/safety/?url=")
                                 If ypos <> 0 Then
                                     ypos += 13
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
                                         ' The end of the cut is the first "/" found from five
                                         ' characters past the start of the embedded "http". Mid
                                         ' keeps only the text before it, and if no such slash
                                         ' exists the decoded href is kept whole.
-                                        Dim ypos3 As Long = InStr(ypos2 + 5, Value, "/")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2 + 5), Value, "/")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If
@@ -622,9 +622,9 @@ Partial Public Class frmMain
                         Do
                             ' The marker is the seven characters "url":" including the quotes. A
                             ' match at i1 means the value starts at i1+7.
-                            i1 = InStr(i3, DownloadResult.sText, """url"":""")
+                            i1 = InStr(CInt(i3), DownloadResult.sText, """url"":""")
                             If i1 = 0 Then Exit Do
-                            i2 = InStr(i1 + 7, DownloadResult.sText, """")
+                            i2 = InStr(CInt(i1 + 7), DownloadResult.sText, """")
                             If i2 <> 0 Then
                                 aValues(UBound(aValues)) = Mid(DownloadResult.sText, i1 + 7, i2 - i1 - 7)
                                 ReDim Preserve aValues(0 To UBound(aValues) + 1)
@@ -774,9 +774,9 @@ Partial Public Class frmMain
                                 Dim ypos As Long = InStr(Value, "/safety/?url=")
                                 If ypos <> 0 Then
                                     ypos += 13
-                                    Dim ypos2 As Long = InStr(ypos, Value, "http")
+                                    Dim ypos2 As Long = InStr(CInt(ypos), Value, "http")
                                     If ypos2 <> 0 Then
-                                        Dim ypos3 As Long = InStr(ypos2 + 5, Value, "/")
+                                        Dim ypos3 As Long = InStr(CInt(ypos2 + 5), Value, "/")
                                         If ypos3 <> 0 Then
                                             Value = Mid(Value, ypos2, ypos3 - ypos2)
                                         End If

@@ -611,8 +611,7 @@ Partial Public Class frmMain
 		VisitZalveNo(_URLType.PurchasePage)
 	End Sub
 
-	Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
-	End Sub
+	' Button1_Click_1 stands in frmMain.9.vb (with its Handles clause).
 
 
 	''' <summary>

@@ -316,7 +316,7 @@ Partial Module Module1
 			' Lowercase letters, digits, "-", "_" and "." are the only characters allowed in an
 			' address; every scanned character is lowercased with the invariant culture before
 			' this test.
-			sAllowed = "0123456789QWERTYUIOPASDFGHJKLZXCVBNM-_.".ToLower(Globalization.CultureInfo.InvariantCulture)
+			sAllowed = "0123456789QWERTYUIOPASDFGHJKLZXCVBNM-_.".ToLower(System.Globalization.CultureInfo.InvariantCulture)
 
 			f = 1
 			While True
@@ -333,7 +333,7 @@ Partial Module Module1
 					'email address detected
 					'go left
 					For i = AtPosition1 - 1 To IIf(AtPosition1 - MaxBeforeSymbols > 0, AtPosition1 - MaxBeforeSymbols, 1) Step -1
-						sc = Mid(sText, CInt(i), 1).ToLower(Globalization.CultureInfo.InvariantCulture)
+						sc = Mid(sText, CInt(i), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 						If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 							uname = sc & uname
 						Else
@@ -342,7 +342,7 @@ Partial Module Module1
 					Next
 					'go right
 					For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, Len(sText) - MaxAfterSymbols, Len(sText)) Step 1
-						sc = Mid(sText, CInt(s), 1).ToLower(Globalization.CultureInfo.InvariantCulture)
+						sc = Mid(sText, CInt(s), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 						If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 							udomain = udomain & sc
 						Else
@@ -359,7 +359,7 @@ Partial Module Module1
 							Exit While
 
 						End If
-						sTemp = (uname & "@" & udomain).ToLower(Globalization.CultureInfo.InvariantCulture)
+						sTemp = (uname & "@" & udomain).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 						' An address is kept only if IsValidEmail accepts it and
 						' CheckEmailExtensions returns False; a True result means the address is
 						' skipped.
@@ -417,7 +417,7 @@ Partial Module Module1
 		Dim blSent As Boolean = False
 		Dim LoopN As Integer = 0
 
-		sAllowed = "0123456789QWERTYUIOPASDFGHJKLZXCVBNM-_.".ToLower(Globalization.CultureInfo.InvariantCulture)
+		sAllowed = "0123456789QWERTYUIOPASDFGHJKLZXCVBNM-_.".ToLower(System.Globalization.CultureInfo.InvariantCulture)
 
 		f = 1
 		While True
@@ -440,7 +440,7 @@ Partial Module Module1
 				'email address detected
 				'go left
 				For i = AtPosition1 - 1 To IIf(AtPosition1 - MaxBeforeSymbols > 0, AtPosition1 - MaxBeforeSymbols, 1) Step -1
-					sc = Mid(sText, CInt(i), 1).ToLower(Globalization.CultureInfo.InvariantCulture)
+					sc = Mid(sText, CInt(i), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 					If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 						uname = sc & uname
 					Else
@@ -449,7 +449,7 @@ Partial Module Module1
 				Next
 				'go right
 				For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, Len(sText) - MaxAfterSymbols, Len(sText)) Step 1
-					sc = Mid(sText, CInt(s), 1).ToLower(Globalization.CultureInfo.InvariantCulture)
+					sc = Mid(sText, CInt(s), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 					If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 						udomain = udomain & sc
 					Else
@@ -463,7 +463,7 @@ Partial Module Module1
 					If udomain.Contains(".") Then
 						If Len(uname) >= 2 Then
 							If Len(udomain) >= 3 Then
-								sTemp = (uname & "@" & udomain).ToLower(Globalization.CultureInfo.InvariantCulture)
+								sTemp = (uname & "@" & udomain).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 								' Duplicates are detected by comparing the Email field of the
 								' entries already in the list.
 								If FoundEmails.Find(Function(obj As EmailAndName) obj.Email = sTemp) Is Nothing Then

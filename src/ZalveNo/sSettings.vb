@@ -90,7 +90,7 @@ Friend Class sSettings
     ''' saved data.
     ''' </summary>
     <DataMember()>
-    Public Property VerifierBlackList As Dictionary(Of String, CompareMethod)
+    Public Property VerifierBlackList As Dictionary(Of String, Microsoft.VisualBasic.CompareMethod)
     <DataMember()>
     Public Property VerifierWhiteListCheck As Boolean
     ''' <summary>
@@ -98,7 +98,7 @@ Friend Class sSettings
     ''' Nothing dictionary, and readers must check both.
     ''' </summary>
     <DataMember()>
-    Public Property VerifierWhiteList As Dictionary(Of String, CompareMethod)
+    Public Property VerifierWhiteList As Dictionary(Of String, Microsoft.VisualBasic.CompareMethod)
     <DataMember()>
     Public Property VerifierMXSMTPCheck As Boolean
     <DataMember()>

@@ -1,0 +1,272 @@
+Imports System.IO
+Imports System.Threading
+
+Namespace ZalveNo
+Partial Public Class frmMain
+
+    ''' <summary>
+    ''' Keeps the statistics of the URL's domain (the host in lower case). Mode 0: a URL of the
+    ''' domain was queued. Mode 1: a page of it was processed, with its scan result and size; a
+    ''' page of size 0 counts as failed. When AllowSkip is set, a processed page can make the
+    ''' domain blocked by the connection settings (maximum pages or contacts per domain, no
+    ''' contacts after N pages, no new contacts for N pages, N failures in a row); a blocked domain
+    ''' goes to DomainBlockQueue, whose URLs RemoveBlockedDomains then drops.
+    ''' </summary>
+    Public Sub DomainsCheck(ByVal Mode As Integer, ByVal sURL As String, ByVal Result As sSearchEmailsResult, ByVal Size As Long, ByVal AllowSkip As Boolean)
+        Dim key As String = LCase(GetDomainOnlyFromURL(sURL))
+        If key = "" Then Exit Sub
+        Dim block As Boolean = False
+
+        SyncLock Domains
+            Dim d As sDomains = Domains.Find(Function(m) m.GetDomain = key)
+            If d Is Nothing Then
+                d = New sDomains(key)
+                Domains.Add(d)
+            End If
+
+            If Mode = 0 Then
+                d.AddSeen()
+                Exit Sub
+            End If
+
+            Dim contacts As Long = Result.TotalEmails + Result.TotalPhones + Result.TotalSkypes + Result.TotalCustoms
+            d.AddProcessed(contacts, Size, Size = 0)
+
+            If AllowSkip AndAlso Not d.GetIsBlocked AndAlso EESettings IsNot Nothing Then
+                With EESettings.ConnectionSettings
+                    If .MaximumPagesCheck AndAlso .MaximumPagesNum > 0 AndAlso d.GetTotalProcessed >= .MaximumPagesNum Then block = True
+                    If .MaximumEmailsCheck AndAlso .MaximumEmailsNum > 0 AndAlso d.GetTotalFoundContacts >= .MaximumEmailsNum Then block = True
+                    If .SkipIfEmailsNotExistsCheck AndAlso .SkipIfEmailsNotExistsNum > 0 AndAlso d.GetTotalFoundContacts = 0 AndAlso d.GetTotalProcessed >= .SkipIfEmailsNotExistsNum Then block = True
+                    If .SkipIfNewEMailsNotExistsCheck AndAlso .SkipIfNewEMailsNotExistsNum > 0 AndAlso d.GetPagesSinceNewContact >= .SkipIfNewEMailsNotExistsNum Then block = True
+                    If .SkipIfTimeoutCheck AndAlso .SkipIfTimeoutNum > 0 AndAlso d.GetFailures >= .SkipIfTimeoutNum Then block = True
+                End With
+                If block Then d.DoBlockDomain()
+            End If
+        End SyncLock
+
+        If block Then
+            SyncLock DomainBlockQueue
+                If Not DomainBlockQueue.Contains(key) Then DomainBlockQueue.Add(key)
+            End SyncLock
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The domain refresh calls this after each rebuild. Failures are counted per domain as a run
+    ''' that a good page ends (sDomains.AddProcessed), so there is nothing left to clear here.
+    ''' </summary>
+    Public Function ClearDomainsTimeouts() As Boolean
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Sets the size of the virtual e-mail list to the number of cached rows.
+    ''' </summary>
+    Public Sub RecalcVirtualListSize()
+        If ListEmails.InvokeRequired Then
+            ListEmails.Invoke(New Action(AddressOf RecalcVirtualListSize))
+            Exit Sub
+        End If
+        ListEmails.VirtualListSize = ListEmailsCacheV2.Count
+    End Sub
+
+    ''' <summary>
+    ''' Empties the current project: found contacts, queue, seen URLs, domains, counters and the
+    ''' pending list buffers, then refreshes the status bar.
+    ''' </summary>
+    Public Sub NewProject()
+        ClearALL(False)
+        SyncLock TOQ
+            TOQ.Clear()
+        End SyncLock
+        SyncLock EmailsBuffer
+            EmailsBuffer.Clear()
+        End SyncLock
+        SyncLock QueueBuffer2
+            QueueBuffer2.Clear()
+        End SyncLock
+        SyncLock QueueUpdateBuffer
+            QueueUpdateBuffer.Clear()
+        End SyncLock
+        RecalcStatus()
+        UpdateStatus1Wrapper()
+    End Sub
+
+    ''' <summary>
+    ''' Timer work: applies the queued row status changes to the queue list.
+    ''' </summary>
+    Public Function DoUpdateQueueModified() As Boolean
+        Try
+            DoUpdateQueueUpdateBufferWrapper()
+        Catch ex As Exception
+        End Try
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Timer work: rebuilds the thread list.
+    ''' </summary>
+    Public Function DoUpdateThreads() As Boolean
+        Try
+            DoThreadsUpdate()
+        Catch ex As Exception
+        End Try
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Timer work: refreshes the status bar on the UI thread.
+    ''' </summary>
+    Public Function UpdateStatus() As Object
+        Try
+            UpdateStatus1Wrapper()
+        Catch ex As Exception
+        End Try
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Applies the queued row status changes; runs on the UI thread.
+    ''' </summary>
+    Public Sub UpdateQueueBufferOnUiThread()
+        DoUpdateQueueUpdateBufferVirtual()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the URL of every queue row, one per line, to a text file the user picks.
+    ''' </summary>
+    Public Sub SaveUrlsList()
+        Using sfd As New SaveFileDialog
+            sfd.Filter = "Text files|*.txt|All files|*.*"
+            sfd.FileName = "urls.txt"
+            If sfd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            Dim lines As New List(Of String)
+            SyncLock ListQueueCacheV2
+                For Each q As ListQueueCacheV2Structure In ListQueueCacheV2
+                    If q.Subitem1 <> "" Then lines.Add(q.Subitem1)
+                Next
+            End SyncLock
+            Try
+                File.WriteAllLines(sfd.FileName, lines)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Removes every found address whose domain is the domain of one of the selected rows (the
+    ''' inverse of MenuRemoveOtherDomains).
+    ''' </summary>
+    Public Sub RemoveAllFromSelectedDomain()
+        Dim domainsToDelete As New List(Of String)
+        For Each itemindex In ListEmails.SelectedIndices
+            domainsToDelete.Add(GetDomainFromEmail(ListEmailsCacheV2(CInt(itemindex)).Subitem0))
+        Next
+        If domainsToDelete.Count = 0 Then Exit Sub
+
+        Try
+            Dim iTotalRemoved As Integer
+            SyncLock ListEmailsCacheV2
+                Dim ItemsToDelete = ListEmailsCacheV2.FindAll(Function(itm) domainsToDelete.Contains(GetDomainFromEmail(itm.Subitem0)))
+                For Each itm In ItemsToDelete
+                    ListEmailsCacheV2.Remove(itm)
+                    Emails.Remove(itm.Subitem0)
+                    iTotalRemoved += 1
+                Next
+                RecalcVirtualListSize()
+                RecalcStatus()
+            End SyncLock
+            MsgBox(iTotalRemoved & " item(s) removed.", MsgBoxStyle.Information)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Company search: asks for a company name and searches the engines of the chosen country for
+    ''' it, following result pages one level deep.
+    ''' </summary>
+    Public Sub MenuCompanySearchClick()
+        Dim sCompany As String = Trim(InputBox("Company name:", "Company search"))
+        If sCompany = "" Then Exit Sub
+        ClearALL(False)
+        tabControl1.SelectTab(1)
+        Dim Rules As New _GlobalRules
+        Rules.MaxDepth = 1
+        Rules.MaxLinks = -1
+        StartAllSESearchbyCountry("""" & sCompany & """ email", Rules, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Worker of a queued file: scans it for contacts (ReadAndDisplayFilesAsync clears
+    ''' FileNowProcessing when done).
+    ''' </summary>
+    Public Async Function ReadEmailsFromFiles(ByVal TempTOQ As sToq) As Task
+        Await ReadAndDisplayFilesAsync(TempTOQ)
+    End Function
+
+    ''' <summary>
+    ''' Thread start of a mailbox search: the argument is the _MailBoxSearchData.
+    ''' </summary>
+    Public Sub ProcessMailBoxSearch(ByVal obj As Object)
+        StartMailBoxSearch(CType(obj, _MailBoxSearchData))
+    End Sub
+
+    ''' <summary>
+    ''' Whois worker: asks whois.iana.org which server holds the domain, asks that server and
+    ''' scans the reply for contacts.
+    ''' </summary>
+    Public Sub ReadAndProcessWhois(ByVal yelpthread1 As YelpThread)
+        Dim TempTOQ As sToq = yelpthread1.TempTOQ
+        Try
+            ShowPlayIconSub(TempTOQ.Guid)
+            Dim ss1 As Date = Now
+            Dim sDomain As String = Trim(TempTOQ.URL)
+            If InStr(sDomain, "://") <> 0 Then sDomain = GetDomainOnlyFromURL(sDomain)
+            sDomain = Replace(sDomain, "www.", "", 1, 1, CompareMethod.Text)
+
+            Dim sServer As String = "whois.iana.org"
+            Dim sReply As String = DoWhoisLookup(sDomain, sServer)
+            Dim refer As String = Trim(GetBetween(Replace(sReply, "<br>", vbLf), "refer:", vbLf))
+            If refer <> "" Then sReply = DoWhoisLookup(sDomain, refer)
+            sReply = Replace(sReply, "<br>", vbCrLf)
+
+            Dim sr = SearchEmails(sReply, TOQ_Types.TypeWhois, "whois://" & sDomain, TempTOQ.Keywords, TempTOQ.Guid, TempTOQ.GlobalRules, False, Nothing)
+            Dim tsb As TimeSpan = Now.Subtract(ss1)
+            UpdateListQueuebyGUIDSub(TempTOQ.Guid, 1, "OK", "", FormatFileSize(Len(sReply)), LCL(296) & " " & Int(tsb.TotalMilliseconds) & " ms", sr.TotalEmails + sr.TotalPhones + sr.TotalSkypes, "")
+        Catch ex As Exception
+            UpdateListQueuebyGUIDSub(TempTOQ.Guid, 2, ex.Message, "", "", "", "", "")
+        End Try
+        ProcessedCounter += 1
+        ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
+    End Sub
+
+    ''' <summary>
+    ''' Google Maps worker. Not written yet: the row is marked failed and the slot freed.
+    ''' </summary>
+    Public Sub ReadAndProcessGoogleMaps(ByVal yelpthread1 As YelpThread)
+        EndUnavailableJob(yelpthread1)
+    End Sub
+
+    ''' <summary>
+    ''' Verifier worker. Not written yet: the row is marked failed and the slot freed.
+    ''' </summary>
+    Public Sub VerifyEmailSub(ByVal yelpthread1 As YelpThread)
+        EndUnavailableJob(yelpthread1)
+    End Sub
+
+    ''' <summary>
+    ''' Sender worker. Not written yet: the row is marked failed and the slot freed.
+    ''' </summary>
+    Public Sub SendEmailSub(ByVal yelpthread1 As YelpThread)
+        EndUnavailableJob(yelpthread1)
+    End Sub
+
+    Private Sub EndUnavailableJob(ByVal yelpthread1 As YelpThread)
+        UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid, 2, "Not available in this version", "", "", "", "", "")
+        ProcessedCounter += 1
+        ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
+    End Sub
+
+End Class
+End Namespace
