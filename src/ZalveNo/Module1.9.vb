@@ -38,6 +38,16 @@ End Enum
 Partial Module Module1
 
     ''' <summary>
+    ''' Base address of the licence status server (key Check and Reset); App.config's
+    ''' "StatusServerURL" setting gives it.
+    ''' </summary>
+    Public StatusServerURL As String = If(Global.System.Configuration.ConfigurationManager.AppSettings("StatusServerURL"), "http://127.0.0.1:5080/")
+    ''' <summary>
+    ''' The whois server asked first (port 43); App.config's "WhoisServer" setting gives it.
+    ''' </summary>
+    Public WhoisServer As String = If(Global.System.Configuration.ConfigurationManager.AppSettings("WhoisServer"), "127.0.0.1")
+
+    ''' <summary>
     ''' Downloads sURL with an HttpWebRequest and returns the text, the address the request ended
     ''' at (after redirects), the raw bytes and the proxy used. The proxy comes from GetProxy when
     ''' EESettings.ProxyUseForWebsites is on; cookies from CookiesAndUserAgent. SetUserAgent and

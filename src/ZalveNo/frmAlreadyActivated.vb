@@ -14,7 +14,7 @@ Public Class frmAlreadyActivated
 
             Using Client As New CookieAwareWebClient
                 Client.Timeout = 30000
-                Dim html As String = Client.DownloadString("http://status.vendor.example/Reset?Key=" & HttpUtility.UrlEncode(Trim(RegKey)))
+                Dim html As String = Client.DownloadString(StatusServerURL & "Reset?Key=" & HttpUtility.UrlEncode(Trim(RegKey)))
                 ' An empty reply, or one containing "Failed", counts as failure; any other text
                 ' counts as success.
                 If html = "" OrElse html.Contains("Failed") Then

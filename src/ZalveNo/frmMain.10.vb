@@ -21,7 +21,7 @@ Partial Public Class frmMain
         sKey = Trim(sKey)
         Dim Result As _DownloadURL
         Try
-            Result = DownloadURL("http://status.zalveno.com/Check?Key=" & UrlEncode(sKey) & "&name=" & UrlEncode(System.Environment.MachineName), False, "", "", False)
+            Result = DownloadURL(StatusServerURL & "Check?Key=" & UrlEncode(sKey) & "&name=" & UrlEncode(System.Environment.MachineName), False, "", "", False)
         Catch ex As Exception
             ReplyFromDownloader = _ReplyFromDownloaderType.ConnectionError
             Return Nothing
@@ -62,7 +62,18 @@ Partial Public Class frmMain
         Return Nothing
     End Function
 
-    Private Sub tmrCheckReply_Tick(sender As Object, e As EventArgs)
+    ''' <summary>
+    ''' Checks the saved key once after the start, on a worker thread; tmrCheckReply acts on the reply.
+    ''' </summary>
+    Private Sub tmrCheckLic_Tick(sender As Object, e As EventArgs) Handles tmrCheckLic.Tick
+        tmrCheckLic.Enabled = False
+        If EESettings.sKey = "" Then Exit Sub
+        ReplyFromDownloader = _ReplyFromDownloaderType.NoReply
+        Task.Run(Sub() DoSomething(EESettings.sKey))
+        tmrCheckReply.Enabled = True
+    End Sub
+
+    Private Sub tmrCheckReply_Tick(sender As Object, e As EventArgs) Handles tmrCheckReply.Tick
         If ReplyFromDownloader <> _ReplyFromDownloaderType.NoReply Then
             tmrCheckReply.Enabled = False
             Select Case ReplyFromDownloader

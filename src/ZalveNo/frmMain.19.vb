@@ -213,8 +213,8 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Whois worker: asks whois.iana.org which server holds the domain, asks that server and
-    ''' scans the reply for contacts.
+    ''' Whois worker: asks the whois server of the settings (WhoisServer) which server holds the
+    ''' domain, asks the server it refers to (if any) and scans the reply for contacts.
     ''' </summary>
     Public Sub ReadAndProcessWhois(ByVal yelpthread1 As YelpThread)
         Dim TempTOQ As sToq = yelpthread1.TempTOQ
@@ -225,7 +225,7 @@ Partial Public Class frmMain
             If InStr(sDomain, "://") <> 0 Then sDomain = GetDomainOnlyFromURL(sDomain)
             sDomain = Replace(sDomain, "www.", "", 1, 1, CompareMethod.Text)
 
-            Dim sServer As String = "whois.iana.org"
+            Dim sServer As String = WhoisServer
             Dim sReply As String = DoWhoisLookup(sDomain, sServer)
             Dim refer As String = Trim(GetBetween(Replace(sReply, "<br>", vbLf), "refer:", vbLf))
             If refer <> "" Then sReply = DoWhoisLookup(sDomain, refer)

@@ -341,7 +341,7 @@ Partial Module Module1
 						End If
 					Next
 					'go right
-					For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, Len(sText) - MaxAfterSymbols, Len(sText)) Step 1
+					For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, AtPosition1 + MaxAfterSymbols, Len(sText)) Step 1
 						sc = Mid(sText, CInt(s), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 						If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 							udomain = udomain & sc
@@ -448,7 +448,7 @@ Partial Module Module1
 					End If
 				Next
 				'go right
-				For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, Len(sText) - MaxAfterSymbols, Len(sText)) Step 1
+				For s = AtPosition1 + 1 To IIf(Len(sText) - AtPosition1 - MaxAfterSymbols > 0, AtPosition1 + MaxAfterSymbols, Len(sText)) Step 1
 					sc = Mid(sText, CInt(s), 1).ToLower(System.Globalization.CultureInfo.InvariantCulture)
 					If InStr(sAllowed, sc, CompareMethod.Text) > 0 Then
 						udomain = udomain & sc

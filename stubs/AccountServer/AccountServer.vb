@@ -1,7 +1,9 @@
 ' Stand-in of the account and licence server (a server no registry serves): an HttpListener on
-' 127.0.0.1 answering the Account/... actions the launcher posts. Sign-in actions work on the
-' accounts it keeps in memory; the licence part always refuses: no action ever answers "err100",
-' and GetLicenseInfo lists no licence. GetCode prints the code on the console in place of a mail.
+' 127.0.0.1 answering the Account/... actions the launcher posts and the extractor's key status
+' requests (Check, Reset). Sign-in actions work on the accounts it keeps in memory. The licence
+' part always refuses: no action ever answers "err100", GetLicenseInfo lists no licence, Check
+' answers every key as the free licence and Reset fails. GetCode prints the code on the console
+' in place of a mail.
 ' Start: mono AccountServer.exe [port]   (default 5080)
 Imports System.Net
 Imports System.Web
@@ -43,7 +45,9 @@ Namespace AccountServer
                 Using r As New IO.StreamReader(ctx.Request.InputStream)
                     body = r.ReadToEnd()
                 End Using
-                Dim reply As String = Answer(ctx.Request.Url.AbsolutePath.Trim("/"c), HttpUtility.ParseQueryString(body))
+                Dim fields = HttpUtility.ParseQueryString(ctx.Request.Url.Query)
+                fields.Add(HttpUtility.ParseQueryString(body))
+                Dim reply As String = Answer(ctx.Request.Url.AbsolutePath.Trim("/"c), fields)
                 Dim b = Text.Encoding.UTF8.GetBytes(reply)
                 ctx.Response.ContentType = If(reply.StartsWith("{") OrElse reply.StartsWith("["), "application/json", "text/plain")
                 ctx.Response.OutputStream.Write(b, 0, b.Length)
@@ -91,6 +95,11 @@ Namespace AccountServer
                         Return If(acc Is Nothing, "err2", "err1")
                     Case "Account/ResetLicense", "Account/MoveLicense"
                         Return If(signedIn, "err2", "err0")
+                    Case "Check"
+                        ' The extractor's key check: every key is answered as the free licence.
+                        Return "<REPLY_CODE_FREE>"
+                    Case "Reset"
+                        Return "Failed"
                     Case Else
                         Return "err404"
                 End Select
