@@ -11,7 +11,8 @@ Partial Module Module1
 #Region "Default Settings"
     ''' <summary>
     ''' Each list is loaded in its own Try block, so a missing or broken file shows a message box
-    ''' and leaves only that list empty or partly filled, while the later lists still load.
+    ''' and leaves only that list empty or partly filled, while the later lists still load. The
+    ''' .dat files sit beside the program (its base directory, also when a host loads it).
     ''' </summary>
     Public Sub LoadDefaults()
         Dim j As Long
@@ -21,7 +22,7 @@ Partial Module Module1
         ' Yelp domains
         EESettings.Yelp = New List(Of sYelp)
         Try
-            Using sr As New IO.StreamReader(Application.StartupPath & "\yelpdomains.dat")
+            Using sr As New IO.StreamReader(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "yelpdomains.dat"))
                 ' Lines are split on CrLf only, so a file with bare LF line endings yields one
                 ' long line.
                 sCurr = Split(sr.ReadToEnd, ControlChars.CrLf)
@@ -52,7 +53,7 @@ Partial Module Module1
         '   TLD is not more in use (I don't need it)
         EESettings.Countries = New List(Of ZalveNo.sCountry) ' Init
         Try
-            Using sr As New IO.StreamReader(Application.StartupPath & "\countries.dat")
+            Using sr As New IO.StreamReader(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "countries.dat"))
                 sCurr = Split(sr.ReadToEnd, ControlChars.CrLf)
 
                 For j = 0 To UBound(sCurr)
@@ -72,7 +73,7 @@ Partial Module Module1
         ' USA States
         EESettings.States = New List(Of ZalveNo.sState) ' Init
         Try
-            Using sr As New IO.StreamReader(Application.StartupPath & "\usa-states.dat")
+            Using sr As New IO.StreamReader(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "usa-states.dat"))
                 sCurr = Split(sr.ReadToEnd, ControlChars.CrLf)
 
                 For j = 0 To UBound(sCurr)
@@ -92,7 +93,7 @@ Partial Module Module1
         ' Languages
         EESettings.Languages = New List(Of ZalveNo.sLanguage) ' Init
         Try
-            Using sr As New IO.StreamReader(Application.StartupPath & "\fb-langs.dat")
+            Using sr As New IO.StreamReader(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "fb-langs.dat"))
                 sCurr = Split(sr.ReadToEnd, ControlChars.CrLf)
 
                 For j = 0 To UBound(sCurr)
@@ -114,7 +115,7 @@ Partial Module Module1
         ' User Agent's (Release 1.0.0.6)
         EESettings.UserAgents = New List(Of String) ' Init
         Try
-            Using sr As New IO.StreamReader(Application.StartupPath & "\user-agents.dat")
+            Using sr As New IO.StreamReader(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "user-agents.dat"))
                 sCurr = Split(sr.ReadToEnd, ControlChars.CrLf)
 
                 For j = 0 To UBound(sCurr)
@@ -382,10 +383,13 @@ Partial Module Module1
         Dim i As Integer
 
         ' Make sure we have this file
-        sPath = Application.StartupPath & "\Langs\" & sFileName
-        ' A missing file leaves LCL as it was, so any earlier translation stays in use.
+        ' The Langs folder sits beside the program (as the launcher's language files do).
+        sPath = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Langs", sFileName)
+        ' A missing file leaves LCL as it was, so any earlier translation stays in use. With none
+        ' yet (a start with a language that is not shipped), English stands in.
         If System.IO.File.Exists(sPath) = False Then
             MsgBox("Language file is not found!" & vbCrLf & sPath)
+            If LCL Is Nothing AndAlso sFileName <> "english.ini" Then LoadLanguage("english.ini")
             Exit Sub
         End If
 

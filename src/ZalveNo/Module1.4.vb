@@ -91,7 +91,8 @@ Partial Module Module1
             GlobalTotalSkipped = 0
 
 
-            .ListQueue.Items.Clear()
+            ' A virtual list has no Items to clear (it throws); its size was set to 0 above.
+            If Not .ListQueue.VirtualMode Then .ListQueue.Items.Clear()
 
             .ListDomains.Items.Clear()
 
@@ -632,14 +633,19 @@ Partial Module Module1
         Dim UpgradeLiteBusiness As String = "https://store.payproglobal.com/checkout?products[1][id]=45365"
         Dim UpgradeLitePersonal As String = "https://store.payproglobal.com/checkout?products[1][id]=45364"
 
-        If CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
-            System.Diagnostics.Process.Start(UpgradeLitePersonal)
+        Try
+            If CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
+                System.Diagnostics.Process.Start(UpgradeLitePersonal)
 
-        End If
+            End If
 
-        If CurrentLicense = _LicenseType.TypeLiteBusinessLicense Then
-            System.Diagnostics.Process.Start(UpgradeLiteBusiness)
-        End If
+            If CurrentLicense = _LicenseType.TypeLiteBusinessLicense Then
+                System.Diagnostics.Process.Start(UpgradeLiteBusiness)
+            End If
+        Catch ex As Exception
+            ' No browser: the error is shown and nothing else happens.
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
 
     End Sub
 

@@ -5,9 +5,9 @@ Namespace ZalveNo
 Public Class frmAbout
 
     Private Sub frmAbout_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        lblTitle.Text = Application.ProductName
-        lblVersion.Text = "Version " & Application.ProductVersion
-        lblCopyright.Text = Application.CompanyName
+        lblTitle.Text = My.Application.Info.Title
+        lblVersion.Text = "Version " & My.Application.Info.Version.ToString()
+        lblCopyright.Text = My.Application.Info.CompanyName
     End Sub
 
 End Class

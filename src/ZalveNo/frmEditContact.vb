@@ -35,8 +35,9 @@ Public Class frmEditContact
     End Sub
 
     Private Sub OK_Click(sender As Object, e As EventArgs) Handles OK.Click
+        ' The list is virtual: the edits go into its cache row (ListEmailsCacheV2).
         For Each LL As ListViewItem In (Me.LV.Items)
-            frmMain.ListEmails.FocusedItem.SubItems.Item(LL.Tag).text = LL.SubItems(1).Text
+            frmMain.SetContactField(frmMain.ListEmails.FocusedItem.Index, CInt(LL.Tag), LL.SubItems(1).Text)
         Next
         Me.Close()
     End Sub

@@ -187,7 +187,7 @@ Partial Public Class frmMain
         End With
     End Sub
 
-    Private Sub ToolStripMenuItem20_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem20.Click
+    Private Sub ToolStripMenuItem20_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem20.Click, RemoveAllWithName.Click
         Try
             Dim ToRemove = New List(Of String)
             For Each sel As Object In ListEmails.SelectedIndices

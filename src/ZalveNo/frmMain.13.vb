@@ -431,8 +431,8 @@ Partial Public Class frmMain
                         MsgBox(imap1.LastErrorText, MsgBoxStyle.Critical)
                         Exit Try
                     End If
-                    ' A mailbox is selected only when a folder name was given.
-                    If MailBoxSearchData.cmbFolder <> "" Then imap1.SelectMailbox(MailBoxSearchData.cmbFolder)
+                    ' The chosen folder is read, the inbox when none was chosen.
+                    imap1.SelectMailbox(If(MailBoxSearchData.cmbFolder <> "", MailBoxSearchData.cmbFolder, "INBOX"))
 
                     ' This asks Search to return UIDs rather than sequence numbers.
                     isUid = True

@@ -239,6 +239,11 @@ ContinueFrame:
             ' already met elsewhere in the run.
             LStringLinksDistinct = LStringLinks.Distinct.ToList
             For Each sLink2 In LStringLinksDistinct
+                ' The crawl rules: no links below MaxDepth, none past MaxLinks queued URLs of the
+                ' domain, none of a blocked domain (-1 lifts a limit).
+                If yelpthread1.TempTOQ.GlobalRules.MaxDepth <> -1 AndAlso yelpthread1.TempTOQ.Depth >= yelpthread1.TempTOQ.GlobalRules.MaxDepth Then Exit For
+                If yelpthread1.TempTOQ.GlobalRules.MaxLinks <> -1 AndAlso GetTotalSeenByDomain(sLink2) >= yelpthread1.TempTOQ.GlobalRules.MaxLinks Then Exit For
+                If CheckDomainBlocked(sLink2) Then Continue For
                 If CheckSeen(sLink2) = False Then
                     Dim sGUID As String = GetGUID()
                     SyncLock TOQ

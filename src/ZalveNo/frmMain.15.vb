@@ -228,17 +228,17 @@ CheckGood0:
         End Try
     End Sub
 
-    Async Sub StartWWWSearch(sURL As String)
+    Async Sub StartWWWSearch(sURL As String, Optional MaxDepth As Integer = -1, Optional MaxLinks As Integer = -1)
 
         If LCase(Strings.Left(sURL, 5)) <> "http:" And LCase(Strings.Left(sURL, 6)) <> "https:" Then
             sURL = "http://" & sURL
         End If
 
 
-        ' -1 for both limits disables the depth and link checks in ReadAndProcessSEURL.
+        ' -1 for both limits disables the depth and link checks in ReadAndProcessURLbyTOQ.
         Dim GlobalRules As _GlobalRules
-        GlobalRules.MaxDepth = -1
-        GlobalRules.MaxLinks = -1
+        GlobalRules.MaxDepth = MaxDepth
+        GlobalRules.MaxLinks = MaxLinks
         StopButtonPressed = False
 
 
@@ -251,6 +251,9 @@ CheckGood0:
         ProcessingTime.StopTime = Nothing
 
         ClearALL(True)
+        ' The start page counts as seen, so links back to it do not read it again.
+        CheckSeen(sURL)
+        DomainsCheck(0, sURL, Nothing, 0, False)
 
         Dim SEGUID = GetGUID()
         SyncLock TOQ

@@ -10,10 +10,10 @@ Partial Public Class frmMain
     Inherits Form
 
     ''' <summary>
-    ''' Drains Module1.QueueBuffer2 in an endless loop and hands each batch to
+    ''' Drains Module1.QueueBuffer2 until it is empty and hands each batch to
     ''' DoQueueUpdate2Virtual. Each queued entry becomes a ListViewItem with the text, image index
     ''' and name copied across, five subitems, and a sixth subitem holding the domain of the first.
-    ''' Any exception inside the loop ends it for good; the function then waits one more second and
+    ''' An empty drain or any exception ends the loop; the function then waits one more second and
     ''' completes.
     ''' </summary>
     Public Async Function DoQueueUpdate() As Task
@@ -88,9 +88,11 @@ Partial Public Class frmMain
 
                         ' Awaiting the thread-pool task means the next drain starts only after
                         ' DoQueueUpdate2Virtual has finished with this batch. An empty drain skips
-                        ' the call and loops again at once.
+                        ' the call and ends the loop.
                         Await Task.Factory.StartNew(Sub() DoQueueUpdate2Virtual(mylistLI))
 
+                    Else
+                        Exit Do ' Buffer drained: the callers (timer tick, project load) await this.
                     End If
                 End If
                 mylistLI = Nothing
@@ -109,7 +111,7 @@ Partial Public Class frmMain
     ''' Drains Module1.EmailsBuffer into rows for ListEmails and records each entry's value in
     ''' Module1.Emails. Each batch is passed, with per-column "has data" flags, to
     ''' DoListEmailsUpdate2Wrapper. The delay applies before the first drain and again after an
-    ''' exception has ended the loop.
+    ''' empty drain or an exception has ended the loop.
     ''' </summary>
     Public Async Function DoListEmailsUpdate(Optional delay As Integer = 1000) As Task
 
@@ -367,6 +369,8 @@ Partial Public Class frmMain
                         ' Awaiting keeps batches applied in order, one at a time.
                         Await Task.Factory.StartNew(Sub() DoListEmailsUpdate2Wrapper(mylistLI, rt2))
 
+                    Else
+                        Exit Do ' Buffer drained: the callers (timer tick, project load) await this.
                     End If
                 End If
                 mylistLI = Nothing
@@ -377,7 +381,7 @@ Partial Public Class frmMain
         Catch ez As Exception
         End Try
 
-        ' This is reached only after an exception has left the endless loop.
+        ' This is reached after an empty drain or an exception has left the loop.
         Await Task.Delay(delay)
 
     End Function

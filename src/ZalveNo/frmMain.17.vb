@@ -167,7 +167,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Async Sub ButtonUpdateDomains_Click(sender As Object, e As EventArgs)
+    Private Async Sub ButtonUpdateDomains_Click(sender As Object, e As EventArgs) Handles ButtonUpdateDomains.Click
 
         ' The timer is stopped while refreshing so that a tick cannot start a second refresh on
         ' top of this one.
@@ -242,7 +242,7 @@ Exits:
     ''' The timer is stopped while the e-mails view updates and restarted afterwards, so updates
     ''' never overlap.
     ''' </summary>
-    Private Async Sub tmrUpdateEmails_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateEmails_Tick(sender As Object, e As EventArgs) Handles tmrUpdateEmails.Tick
 
         tmrUpdateEmails.Enabled = False
         Await DoListEmailsUpdate(1000)

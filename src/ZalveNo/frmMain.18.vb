@@ -68,7 +68,7 @@ Partial Public Class frmMain
     ''' is never overlapped by the next tick. When PartialUpdate is True, the GoTo skips the work
     ''' but still reaches the re-enable line.
     ''' </summary>
-    Private Async Sub tmrUpdateQueue_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateQueue_Tick(sender As Object, e As EventArgs) Handles tmrUpdateQueue.Tick
 
         tmrUpdateQueue.Enabled = False
 
@@ -94,7 +94,7 @@ endsub:
     End Sub
 
 
-    Private Async Sub tmrUpdateQueueModified_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateQueueModified_Tick(sender As Object, e As EventArgs) Handles tmrUpdateQueueModified.Tick
 
         tmrUpdateQueueModified.Enabled = False
 
@@ -126,7 +126,7 @@ endsub:
     ''' <summary>
     ''' The thread refresh runs on every tick, because this handler has no PartialUpdate check.
     ''' </summary>
-    Private Async Sub tmrUpdateThreads_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateThreads_Tick(sender As Object, e As EventArgs) Handles tmrUpdateThreads.Tick
 
         tmrUpdateThreads.Enabled = False
 
@@ -145,7 +145,7 @@ endsub:
     End Sub
 
 
-    Private Async Sub tmrUpdateDomains_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateDomains_Tick(sender As Object, e As EventArgs) Handles tmrUpdateDomains.Tick
 
 
         tmrUpdateDomains.Enabled = False
@@ -183,7 +183,7 @@ endsub:
     End Sub
 
 
-    Private Async Sub tmrUpdateStatus_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrUpdateStatus_Tick(sender As Object, e As EventArgs) Handles tmrUpdateStatus.Tick
 
 
         tmrUpdateStatus.Enabled = False
@@ -215,7 +215,7 @@ endsub:
 
     End Sub
 
-    Private Async Sub tmrRemoveBlockedDomains_Tick(sender As Object, e As EventArgs)
+    Private Async Sub tmrRemoveBlockedDomains_Tick(sender As Object, e As EventArgs) Handles tmrRemoveBlockedDomains.Tick
 
         tmrRemoveBlockedDomains.Enabled = False
 
@@ -237,7 +237,7 @@ endsub:
 
     End Sub
 
-    Private Async Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Async Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
         ' GET LOAD DIALOG
 
         Dim ofd As New OpenFileDialog

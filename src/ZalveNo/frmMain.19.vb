@@ -52,15 +52,25 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The domain refresh calls this after each rebuild. Failures are counted per domain as a run
-    ''' that a good page ends (sDomains.AddProcessed), so there is nothing left to clear here.
+    ''' The domain refresh calls this after each rebuild: the failures (timeouts) of the domains
+    ''' that are not blocked are forgotten, so a domain is skipped for timeouts only when they come
+    ''' within one refresh period. True when any domain had failures.
     ''' </summary>
     Public Function ClearDomainsTimeouts() As Boolean
-        Return True
+        Dim cleared As Boolean = False
+        SyncLock Domains
+            For Each d As sDomains In Domains
+                If Not d.GetIsBlocked AndAlso d.GetFailures > 0 Then
+                    d.ClearFailures()
+                    cleared = True
+                End If
+            Next
+        End SyncLock
+        Return cleared
     End Function
 
     ''' <summary>
-    ''' Sets the size of the virtual e-mail list to the number of cached rows.
+    ''' Sets the sizes of the virtual e-mail and queue lists to the numbers of cached rows.
     ''' </summary>
     Public Sub RecalcVirtualListSize()
         If ListEmails.InvokeRequired Then
@@ -68,6 +78,38 @@ Partial Public Class frmMain
             Exit Sub
         End If
         ListEmails.VirtualListSize = ListEmailsCacheV2.Count
+        ListQueue.VirtualListSize = ListQueueCacheV2.Count
+    End Sub
+
+    ''' <summary>
+    ''' Row of the virtual e-mail list: the cache entry's image, name and 26 column texts. A row
+    ''' the cache no longer has (it shrank before the size was set again) is shown blank. No lock
+    ''' is taken: writers hold the cache's lock while they Invoke onto this thread.
+    ''' </summary>
+    Private Sub ListEmails_RetrieveVirtualItem(sender As Object, e As RetrieveVirtualItemEventArgs) Handles ListEmails.RetrieveVirtualItem
+        Try
+            With ListEmailsCacheV2(e.ItemIndex)
+                e.Item = New ListViewItem(New String() {.Subitem0, .Subitem1, .Subitem2, .Subitem3, .Subitem4, .Subitem5, .Subitem6, .Subitem7, .Subitem8, .Subitem9, .Subitem10, .Subitem11, .Subitem12, .Subitem13, .Subitem14, .Subitem15, .Subitem16, .Subitem17, .Subitem18, .Subitem19, .Subitem20, .Subitem21, .Subitem22, .Subitem23, .Subitem24, .Subitem25}, .ImageIndex)
+                e.Item.Name = .Name
+            End With
+        Catch ex As Exception
+            e.Item = New ListViewItem("")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Row of the virtual queue list: the cache entry's image, name (the queue GUID) and 7 column
+    ''' texts; as above, a row the cache no longer has is shown blank.
+    ''' </summary>
+    Private Sub ListQueue_RetrieveVirtualItem(sender As Object, e As RetrieveVirtualItemEventArgs) Handles ListQueue.RetrieveVirtualItem
+        Try
+            With ListQueueCacheV2(e.ItemIndex)
+                e.Item = New ListViewItem(New String() {.Subitem0, .Subitem1, .Subitem2, .Subitem3, .Subitem4, .Subitem5, .Subitem6}, .ImageIndex)
+                e.Item.Name = .Name
+            End With
+        Catch ex As Exception
+            e.Item = New ListViewItem("")
+        End Try
     End Sub
 
     ''' <summary>
@@ -227,7 +269,7 @@ Partial Public Class frmMain
 
             Dim sServer As String = WhoisServer
             Dim sReply As String = DoWhoisLookup(sDomain, sServer)
-            Dim refer As String = Trim(GetBetween(Replace(sReply, "<br>", vbLf), "refer:", vbLf))
+            Dim refer As String = GetBetween(Replace(sReply, "<br>", vbLf), "refer:", vbLf).Trim()
             If refer <> "" Then sReply = DoWhoisLookup(sDomain, refer)
             sReply = Replace(sReply, "<br>", vbCrLf)
 
@@ -248,19 +290,7 @@ Partial Public Class frmMain
         EndUnavailableJob(yelpthread1)
     End Sub
 
-    ''' <summary>
-    ''' Verifier worker. Not written yet: the row is marked failed and the slot freed.
-    ''' </summary>
-    Public Sub VerifyEmailSub(ByVal yelpthread1 As YelpThread)
-        EndUnavailableJob(yelpthread1)
-    End Sub
-
-    ''' <summary>
-    ''' Sender worker. Not written yet: the row is marked failed and the slot freed.
-    ''' </summary>
-    Public Sub SendEmailSub(ByVal yelpthread1 As YelpThread)
-        EndUnavailableJob(yelpthread1)
-    End Sub
+    ' The verifier and sender workers (VerifyEmailSub, SendEmailSub) are in frmMain.23.vb.
 
     Private Sub EndUnavailableJob(ByVal yelpthread1 As YelpThread)
         UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid, 2, "Not available in this version", "", "", "", "", "")

@@ -391,6 +391,7 @@ OrElse CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
 
         ListDomains.FullRowSelect = True
         ListDomains.View = View.Details
+        ListDomains.SmallImageList = ImageListDomains
 
         ListDomains.Columns.Add(LCL(298))
         ListDomains.Columns(0).Width = 550

@@ -562,7 +562,12 @@ Partial Public Class frmMain
     Private Sub MenuInternetSettings_Click(sender As Object, e As EventArgs) Handles MenuInternetSettings.Click
         ' The shell opens the control panel applet by its file name, which shows the Windows
         ' Internet Options dialog.
-        Call System.Diagnostics.Process.Start("inetcpl.cpl")
+        ' Outside Windows there is no such applet; the error is shown and nothing else happens.
+        Try
+            Call System.Diagnostics.Process.Start("inetcpl.cpl")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Private Sub MenuQuit_Click(sender As Object, e As EventArgs)

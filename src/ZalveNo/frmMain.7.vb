@@ -89,11 +89,12 @@ FirstLevelReady:
 
                 ' Only anchors inside div/h3/span whose href contains "/biz" are taken. The hrefs
                 ' are relative, so the current page's host is prefixed to build an absolute URL.
-                For Each link3 As HtmlNode In hdoc.DocumentNode.SelectNodes("//div/h3/span/a[contains(@href,""/biz"")]")
+                ' A page with no business link (the last page) has no node list.
+                For Each link3 As HtmlNode In If(hdoc.DocumentNode.SelectNodes("//div/h3/span/a[contains(@href,""/biz"")]"), Enumerable.Empty(Of HtmlNode)())
                     Line123 = link3.GetAttributeValue("href", "")
                     If InStr(Line123, "/biz", CompareMethod.Binary) <> 0 Then
 
-                        Line123 = System.Net.WebUtility.UrlDecode("http://" + uri2.Host + Line123)
+                        Line123 = System.Net.WebUtility.UrlDecode("http://" + uri2.Authority + Line123)
                         Line123 = System.Net.WebUtility.HtmlDecode(Line123)
                         Line123 = CommonURLProcessing(Line123)
                         ' UrlsNum counts every matched business link, whether or not it gets

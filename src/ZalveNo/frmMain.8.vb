@@ -466,7 +466,7 @@ Partial Public Class frmMain
 		frmTwitter.ShowDialog(Me)
 	End Sub
 
-	Private Sub MenuRemoveAllFromThisDomain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuRemoveAllFromThisDomain.Click
+	Private Sub MenuRemoveAllFromThisDomain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuRemoveAllFromThisDomain.Click, RemoveAllFromDomain.Click
 		RemoveAllFromSelectedDomain()
 	End Sub
 

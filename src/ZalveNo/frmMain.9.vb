@@ -559,11 +559,15 @@ Namespace ZalveNo
         Private Sub UpgradeLicenseToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles UpgradeLicenseToolStripMenuItem.Click
             Dim upgradeUrl As String = "https://store.payproglobal.com/checkout?products[1][id]=45365"
             Dim personalUpgradeUrl As String = "https://store.payproglobal.com/checkout?products[1][id]=45364"
-            If Module1.CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
-                Process.Start(personalUpgradeUrl)
-                Exit Sub
-            End If
-            Process.Start(upgradeUrl)
+            Try
+                If Module1.CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
+                    Process.Start(personalUpgradeUrl)
+                    Exit Sub
+                End If
+                Process.Start(upgradeUrl)
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            End Try
         End Sub
 
         ''' <summary>
@@ -587,7 +591,7 @@ Namespace ZalveNo
         ''' <summary>
         ''' Same steps as MenuID2_Click for the language held in MenuID3.Tag.
         ''' </summary>
-        Private Sub MenuID3_Click(sender As Object, e As EventArgs)
+        Private Sub MenuID3_Click(sender As Object, e As EventArgs) Handles MenuID3.Click
             Module1.EESettings.CurrentLang = CLng(MenuID3.Tag)
             MenuID0.Checked = False
             MenuID1.Checked = False
@@ -603,7 +607,7 @@ Namespace ZalveNo
         ''' <summary>
         ''' Same steps as MenuID2_Click for the language held in MenuID4.Tag.
         ''' </summary>
-        Private Sub MenuID4_Click(sender As Object, e As EventArgs)
+        Private Sub MenuID4_Click(sender As Object, e As EventArgs) Handles MenuID4.Click
             Module1.EESettings.CurrentLang = CLng(MenuID4.Tag)
             MenuID0.Checked = False
             MenuID1.Checked = False
@@ -620,7 +624,9 @@ Namespace ZalveNo
             Module1.GoOpenUpgradeLink()
         End Sub
 
-        Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
+        Private Sub BackgroundWorker1_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles BW1.DoWork
+            e.Result = ListFolderFiles(CType(e.Argument, frmMainBW1Params))
+            If e.Result Is Nothing Then e.Cancel = True
         End Sub
 
         ''' <summary>
@@ -725,7 +731,7 @@ Namespace ZalveNo
         ''' Blocks the domain selected in ListDomains and queues it for RemoveBlockedURLs. A domain
         ''' that is already blocked is not queued again.
         ''' </summary>
-        Private Sub ButtonSkipDomain_Click(sender As Object, e As EventArgs)
+        Private Sub ButtonSkipDomain_Click(sender As Object, e As EventArgs) Handles ButtonSkipDomain.Click
             Dim domainName As String = ""
             If ListDomains.SelectedItems IsNot Nothing AndAlso ListDomains.SelectedItems.Count > 0 Then
                 domainName = ListDomains.SelectedItems(0).Text
@@ -751,13 +757,14 @@ Namespace ZalveNo
         Private Sub ButtonReScanDomain_Click(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Private Sub BackgroundWorker1_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BW1.RunWorkerCompleted
+            FolderSearchCompleted(e)
         End Sub
 
         Private Sub ToolStripButton8_Click(sender As Object, e As EventArgs)
         End Sub
 
-        Private Sub ExportToOpenOfficeCalcToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        Private Sub ExportToOpenOfficeCalcToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ExportToOpenOfficeCalcToolStripMenuItem.Click
             SaveToOpenOffice()
         End Sub
 

@@ -23,6 +23,9 @@ Partial Class frmManualParser
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.txtURL = New System.Windows.Forms.TextBox()
+        Me.btnOpen = New System.Windows.Forms.Button()
+        Me.txtFound = New System.Windows.Forms.TextBox()
         Me.lblText = New System.Windows.Forms.Label()
         Me.txtSource = New System.Windows.Forms.TextBox()
         Me.lblResult = New System.Windows.Forms.Label()
@@ -30,17 +33,43 @@ Partial Class frmManualParser
         Me.btnClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
+        'txtURL
+        '
+        Me.txtURL.Location = New System.Drawing.Point(12, 12)
+        Me.txtURL.Size = New System.Drawing.Size(495, 20)
+        Me.txtURL.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtURL.Name = "txtURL"
+        '
+        'btnOpen
+        '
+        Me.btnOpen.Location = New System.Drawing.Point(513, 10)
+        Me.btnOpen.Size = New System.Drawing.Size(75, 23)
+        Me.btnOpen.Text = "Open"
+        Me.btnOpen.UseVisualStyleBackColor = True
+        Me.btnOpen.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnOpen.Name = "btnOpen"
+        '
+        'txtFound
+        '
+        Me.txtFound.Location = New System.Drawing.Point(12, 310)
+        Me.txtFound.Size = New System.Drawing.Size(576, 66)
+        Me.txtFound.Multiline = True
+        Me.txtFound.ReadOnly = True
+        Me.txtFound.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
+        Me.txtFound.Anchor = CType(((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.txtFound.Name = "txtFound"
+        '
         'lblText
         '
-        Me.lblText.Location = New System.Drawing.Point(12, 12)
+        Me.lblText.Location = New System.Drawing.Point(12, 40)
         Me.lblText.AutoSize = True
         Me.lblText.Text = "Paste the text or HTML to scan:"
         Me.lblText.Name = "lblText"
         '
         'txtSource
         '
-        Me.txtSource.Location = New System.Drawing.Point(12, 32)
-        Me.txtSource.Size = New System.Drawing.Size(576, 340)
+        Me.txtSource.Location = New System.Drawing.Point(12, 60)
+        Me.txtSource.Size = New System.Drawing.Size(576, 244)
         Me.txtSource.Multiline = True
         Me.txtSource.ScrollBars = System.Windows.Forms.ScrollBars.Both
         Me.txtSource.MaxLength = 0
@@ -85,12 +114,15 @@ Partial Class frmManualParser
         Me.Controls.Add(Me.lblResult)
         Me.Controls.Add(Me.txtSource)
         Me.Controls.Add(Me.lblText)
+        Me.Controls.Add(Me.txtFound)
+        Me.Controls.Add(Me.btnOpen)
+        Me.Controls.Add(Me.txtURL)
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.ShowInTaskbar = False
         Me.MinimizeBox = False
         Me.CancelButton = Me.btnClose
         Me.Name = "frmManualParser"
-        Me.Text = "Manual parser"
+        Me.Text = "Semi-automatic mode"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -100,5 +132,8 @@ Partial Class frmManualParser
     Friend WithEvents lblResult As System.Windows.Forms.Label
     Friend WithEvents btnParse As System.Windows.Forms.Button
     Friend WithEvents btnClose As System.Windows.Forms.Button
+    Friend WithEvents txtURL As System.Windows.Forms.TextBox
+    Friend WithEvents btnOpen As System.Windows.Forms.Button
+    Friend WithEvents txtFound As System.Windows.Forms.TextBox
 End Class
 End Namespace

@@ -29,6 +29,9 @@ Partial Class frmSESearch
         Me.numDepth = New System.Windows.Forms.NumericUpDown()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
+        Me.lblCountry = New System.Windows.Forms.Label()
+        Me.cmbCountry = New System.Windows.Forms.ComboBox()
+        Me.lvEngines = New System.Windows.Forms.ListView()
         Me.SuspendLayout()
         '
         'lblKey
@@ -61,9 +64,31 @@ Partial Class frmSESearch
         Me.numDepth.Value = New Decimal(New Integer() {0, 0, 0, 0})
         Me.numDepth.Name = "numDepth"
         '
+        'lblCountry
+        '
+        Me.lblCountry.Location = New System.Drawing.Point(12, 100)
+        Me.lblCountry.AutoSize = True
+        Me.lblCountry.Text = "Country:"
+        Me.lblCountry.Name = "lblCountry"
+        '
+        'cmbCountry
+        '
+        Me.cmbCountry.Location = New System.Drawing.Point(100, 97)
+        Me.cmbCountry.Size = New System.Drawing.Size(260, 21)
+        Me.cmbCountry.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cmbCountry.Name = "cmbCountry"
+        '
+        'lvEngines
+        '
+        Me.lvEngines.Location = New System.Drawing.Point(12, 128)
+        Me.lvEngines.Size = New System.Drawing.Size(416, 80)
+        Me.lvEngines.CheckBoxes = True
+        Me.lvEngines.View = System.Windows.Forms.View.List
+        Me.lvEngines.Name = "lvEngines"
+        '
         'btnOK
         '
-        Me.btnOK.Location = New System.Drawing.Point(272, 100)
+        Me.btnOK.Location = New System.Drawing.Point(272, 220)
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.Text = "Start"
         Me.btnOK.UseVisualStyleBackColor = True
@@ -72,7 +97,7 @@ Partial Class frmSESearch
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(353, 100)
+        Me.btnCancel.Location = New System.Drawing.Point(353, 220)
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
@@ -84,7 +109,10 @@ Partial Class frmSESearch
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(440, 135)
+        Me.ClientSize = New System.Drawing.Size(440, 255)
+        Me.Controls.Add(Me.lvEngines)
+        Me.Controls.Add(Me.cmbCountry)
+        Me.Controls.Add(Me.lblCountry)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.numDepth)
@@ -110,5 +138,8 @@ Partial Class frmSESearch
     Friend WithEvents numDepth As System.Windows.Forms.NumericUpDown
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lblCountry As System.Windows.Forms.Label
+    Friend WithEvents cmbCountry As System.Windows.Forms.ComboBox
+    Friend WithEvents lvEngines As System.Windows.Forms.ListView
 End Class
 End Namespace

@@ -27,6 +27,12 @@ Partial Class frmWWWSearch
         Me.txtURL = New System.Windows.Forms.TextBox()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
+        Me.lblDepth = New System.Windows.Forms.Label()
+        Me.numDepth = New System.Windows.Forms.NumericUpDown()
+        Me.lblMaxLinks = New System.Windows.Forms.Label()
+        Me.numMaxLinks = New System.Windows.Forms.NumericUpDown()
+        CType(Me.numDepth, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.numMaxLinks, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'lblURL
@@ -43,9 +49,37 @@ Partial Class frmWWWSearch
         Me.txtURL.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.txtURL.Name = "txtURL"
         '
+        'lblDepth
+        '
+        Me.lblDepth.Location = New System.Drawing.Point(12, 67)
+        Me.lblDepth.AutoSize = True
+        Me.lblDepth.Text = "Link depth (0 = no limit):"
+        Me.lblDepth.Name = "lblDepth"
+        '
+        'numDepth
+        '
+        Me.numDepth.Location = New System.Drawing.Point(250, 65)
+        Me.numDepth.Size = New System.Drawing.Size(80, 20)
+        Me.numDepth.Maximum = New Decimal(New Integer() {1000, 0, 0, 0})
+        Me.numDepth.Name = "numDepth"
+        '
+        'lblMaxLinks
+        '
+        Me.lblMaxLinks.Location = New System.Drawing.Point(12, 95)
+        Me.lblMaxLinks.AutoSize = True
+        Me.lblMaxLinks.Text = "Maximum pages per domain (0 = no limit):"
+        Me.lblMaxLinks.Name = "lblMaxLinks"
+        '
+        'numMaxLinks
+        '
+        Me.numMaxLinks.Location = New System.Drawing.Point(250, 93)
+        Me.numMaxLinks.Size = New System.Drawing.Size(80, 20)
+        Me.numMaxLinks.Maximum = New Decimal(New Integer() {1000000, 0, 0, 0})
+        Me.numMaxLinks.Name = "numMaxLinks"
+        '
         'btnOK
         '
-        Me.btnOK.Location = New System.Drawing.Point(272, 70)
+        Me.btnOK.Location = New System.Drawing.Point(272, 126)
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.Text = "Start"
         Me.btnOK.UseVisualStyleBackColor = True
@@ -54,7 +88,7 @@ Partial Class frmWWWSearch
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(353, 70)
+        Me.btnCancel.Location = New System.Drawing.Point(353, 126)
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
@@ -66,7 +100,11 @@ Partial Class frmWWWSearch
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(440, 105)
+        Me.ClientSize = New System.Drawing.Size(440, 161)
+        Me.Controls.Add(Me.numMaxLinks)
+        Me.Controls.Add(Me.lblMaxLinks)
+        Me.Controls.Add(Me.numDepth)
+        Me.Controls.Add(Me.lblDepth)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.txtURL)
@@ -80,6 +118,8 @@ Partial Class frmWWWSearch
         Me.CancelButton = Me.btnCancel
         Me.Name = "frmWWWSearch"
         Me.Text = "Search a website"
+        CType(Me.numDepth, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.numMaxLinks, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
@@ -88,5 +128,9 @@ Partial Class frmWWWSearch
     Friend WithEvents txtURL As System.Windows.Forms.TextBox
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lblDepth As System.Windows.Forms.Label
+    Friend WithEvents numDepth As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblMaxLinks As System.Windows.Forms.Label
+    Friend WithEvents numMaxLinks As System.Windows.Forms.NumericUpDown
 End Class
 End Namespace

@@ -217,8 +217,13 @@ Partial Module Module1
 				End Select
 		End Select
 
-		' Passing a URL to Process.Start opens it in the default browser.
-		System.Diagnostics.Process.Start(AddressU)
+		' Passing a URL to Process.Start opens it in the default browser. Without one the error
+		' and the address are shown.
+		Try
+			System.Diagnostics.Process.Start(AddressU)
+		Catch ex As Exception
+			MsgBox(ex.Message & vbCrLf & AddressU, MsgBoxStyle.Exclamation)
+		End Try
 
 	End Sub
 

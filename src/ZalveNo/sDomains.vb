@@ -107,6 +107,13 @@ Namespace ZalveNo
         End Property
 
         ''' <summary>
+        ''' Forgets the failures counted so far (ClearDomainsTimeouts).
+        ''' </summary>
+        Public Sub ClearFailures()
+            _Failures = 0
+        End Sub
+
+        ''' <summary>
         ''' Failed pages (timeouts and other errors) in a row.
         ''' </summary>
         Public ReadOnly Property GetFailures As Long

@@ -109,6 +109,12 @@ Friend Class sSettings
     Public Property VerifierMailFrom As String
     <DataMember()>
     Public Property VerifierHELO As String
+    ''' <summary>
+    ''' DNS server the verifier asks for mail exchangers ("address" or "address:port"); empty uses
+    ''' the system's resolver.
+    ''' </summary>
+    <DataMember()>
+    Public Property VerifierDNSServer As String
     <DataMember()>
     Public Property SenderSkipProcessedEmails As Boolean
     <DataMember()>
