@@ -49,17 +49,21 @@ Public Class ExtractorTextTests
                    "<a href=""/form?to=info%40shop.com"">form</a><p>Partner: bob@other.org</p>" &
                    "<p>Open daily from nine to five, closed on public holidays.</p></body></html>"
         Dim gr As New _GlobalRules With {.MustBeFromDomain = True, .MustBeFromDomainText = "shop.com"}
-        Dim r = SearchEmails(page, TOQ_Types.TypeFile, "http://shop.com/contact", "garden", "", gr)
-        Assert.Equal(3L, r.TotalEmails)
-        Assert.Equal({"sales@shop.com", "orders@shop.com", "info@shop.com"}, EmailsBuffer.Select(Function(x) x.ColEmail))
-        Dim sales = EmailsBuffer(0)
-        Assert.Equal({"Sales Team", "http://shop.com/contact", "garden", "Garden Shop", "Tools & seeds"},
-                     {sales.ColName, sales.ColURL, sales.ColKey, sales.ColTitle, sales.ColDescription})
-        Assert.Equal(0, sales.ColType)
+        ' Held so that a main window left by another test can't drain the buffer meanwhile.
+        SyncLock EmailsBuffer
+            Dim r = SearchEmails(page, TOQ_Types.TypeFile, "http://shop.com/contact", "garden", "", gr)
+            Assert.Equal(3L, r.TotalEmails)
+            Assert.Equal({"sales@shop.com", "orders@shop.com", "info@shop.com"}, EmailsBuffer.Select(Function(x) x.ColEmail))
+            Dim sales = EmailsBuffer(0)
+            Assert.Equal({"Sales Team", "http://shop.com/contact", "garden", "Garden Shop", "Tools & seeds"},
+                         {sales.ColName, sales.ColURL, sales.ColKey, sales.ColTitle, sales.ColDescription})
+            Assert.Equal(0, sales.ColType)
+        End SyncLock
     End Sub
 
     <Fact>
     Public Sub AddListEmailsSub_BuffersNewValuesOnce_PhonesByTheirDigits()
+        Threading.Monitor.Enter(EmailsBuffer)
         Dim r = AddListEmailsSub("sales@shop.com", "Sales", "http://shop.com/", "Shop", "", "", "garden", 0)
         Assert.Equal(1L, r.TotalEmails)
         Assert.Equal(0L, Total(AddListEmailsSub("sales@shop.com", "Sales", "http://shop.com/", "Shop", "", "", "garden", 0)))
@@ -78,6 +82,7 @@ Public Class ExtractorTextTests
         Assert.Equal(1L, AddListEmailsSub("ID-77", "", "", "", "", "", "", 3).TotalCustoms)
         Assert.Equal({"sales@shop.com", "+1 (555) 123-4567", "john.doe", "ID-77"}, EmailsBuffer.Select(Function(x) x.ColEmail))
         Assert.Equal({0, 2, 1, 3}, EmailsBuffer.Select(Function(x) x.ColType))
+        Threading.Monitor.Exit(EmailsBuffer)
     End Sub
 
     <Fact>

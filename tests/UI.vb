@@ -1,11 +1,33 @@
 ''' <summary>
-''' Runs a piece of a program on its own STA thread, as a user would: every 100 ms the callback
+''' Runs a piece of a program on the tests' UI thread, as a user would: every 100 ms the callback
 ''' sees each open form, so it can fill a dialog, answer a message box or close a window.
 ''' </summary>
 Public Module UI
+    Private ReadOnly Work As New Collections.Concurrent.BlockingCollection(Of Action)
+    Private UiThread As Threading.Thread
+
+    ''' <summary>
+    ''' All UI work runs on one STA thread that lives as long as the test run: Mono's Windows Forms
+    ''' posts awaited continuations to the first UI thread it met. Between runs it keeps pumping.
+    ''' </summary>
+    Private Sub Pump()
+        Do
+            Dim a As Action = Nothing
+            If Work.TryTake(a, 20) Then a() Else Application.DoEvents()
+        Loop
+    End Sub
+
     Public Sub Run(action As Action, Optional onForm As Action(Of Form) = Nothing, Optional seconds As Integer = 60)
+        SyncLock Work
+            If UiThread Is Nothing Then
+                UiThread = New Threading.Thread(AddressOf Pump) With {.IsBackground = True}
+                UiThread.SetApartmentState(Threading.ApartmentState.STA)
+                UiThread.Start()
+            End If
+        End SyncLock
         Dim err As Exception = Nothing
-        Dim t As New Threading.Thread(
+        Dim done As New Threading.ManualResetEventSlim
+        Work.Add(
             Sub()
                 Dim tm As New Timer With {.Interval = 100}
                 AddHandler tm.Tick, Sub()
@@ -20,14 +42,13 @@ Public Module UI
                 Catch ex As Exception
                     err = ex
                 End Try
-                tm.Stop()
+                tm.Dispose()
                 For Each f In Application.OpenForms.Cast(Of Form).ToList()
                     f.Dispose()
                 Next
+                done.Set()
             End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start()
-        If Not t.Join(seconds * 1000) Then Throw New TimeoutException("UI action did not end")
+        If Not done.Wait(seconds * 1000) Then Throw New TimeoutException("UI action did not end")
         If err IsNot Nothing Then Throw New Exception("UI action failed", err)
     End Sub
 

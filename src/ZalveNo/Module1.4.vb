@@ -85,6 +85,10 @@ Partial Module Module1
             SeenURLs.Clear()
             URLAttempts.Clear()
             Domains.Clear()
+            ' Blocks of the previous search must not remove the new search's URLs.
+            SyncLock DomainBlockQueue
+                DomainBlockQueue.Clear()
+            End SyncLock
 
             StopButtonPressed = False
             ProcessedCounter = 0

@@ -392,7 +392,7 @@ Partial Public Class frmMain
 
                         Next
                     Else
-                        MsgBox(LCL(68), MsgBoxStyle.Critical)
+                        MailBoxMessage(LCL(68), MsgBoxStyle.Critical)
                     End If
                     ' The session is closed both after a normal finish and after a stop. It is not
                     ' reached when an exception is thrown.
@@ -428,7 +428,7 @@ Partial Public Class frmMain
                     If imap1.Login(MailBoxSearchData.txtLogin, MailBoxSearchData.txtPassword) <> True Then
                         ' The server's error text is shown. Exit Try then jumps past the Catch
                         ' block to the closing steps, so Disconnect is not called on this path.
-                        MsgBox(imap1.LastErrorText, MsgBoxStyle.Critical)
+                        MailBoxMessage(imap1.LastErrorText, MsgBoxStyle.Critical)
                         Exit Try
                     End If
                     ' The chosen folder is read, the inbox when none was chosen.
@@ -527,7 +527,7 @@ Partial Public Class frmMain
 
             ' Any exception from either protocol is shown to the user here. The open session is
             ' not closed on this path.
-            MsgBox(ex.Message, MsgBoxStyle.Critical)
+            MailBoxMessage(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 

@@ -103,7 +103,8 @@ Partial Public Class frmMain
                                                     _ListViewItem1 = Nothing
                                                 End SyncLock
 
-                                            End Function)
+                                            End Function, Threading.CancellationToken.None, TaskCreationOptions.None, TaskScheduler.FromCurrentSynchronizationContext())
+                ' (The list is a control: the refill runs on the window's thread.)
 
             End If
 

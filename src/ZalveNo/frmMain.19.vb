@@ -225,18 +225,18 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Company search: asks for a company name and searches the engines of the chosen country for
-    ''' it, following result pages one level deep.
+    ''' Company search: the maps extractor dialog, which queues a maps search for a kind of company
+    ''' in a place (StartGoogleMaps).
     ''' </summary>
     Public Sub MenuCompanySearchClick()
-        Dim sCompany As String = Trim(InputBox("Company name:", "Company search"))
-        If sCompany = "" Then Exit Sub
-        ClearALL(False)
-        tabControl1.SelectTab(1)
-        Dim Rules As New _GlobalRules
-        Rules.MaxDepth = 1
-        Rules.MaxLinks = -1
-        StartAllSESearchbyCountry("""" & sCompany & """ email", Rules, Nothing)
+        ' Lite licences get the upgrade prompt, as the menu item is off for them.
+        If CurrentLicense = _LicenseType.TypeLiteBusinessLicense Or CurrentLicense = _LicenseType.TypeLitePersonalLicense Then
+            If MsgBox(LCL(425), MsgBoxStyle.YesNo Or MsgBoxStyle.Information) = MsgBoxResult.Yes Then
+                GoOpenUpgradeLink()
+            End If
+            Exit Sub
+        End If
+        frmMapsExtractor.ShowDialog(Me)
     End Sub
 
     ''' <summary>
@@ -281,13 +281,6 @@ Partial Public Class frmMain
         End Try
         ProcessedCounter += 1
         ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
-    End Sub
-
-    ''' <summary>
-    ''' Google Maps worker. Not written yet: the row is marked failed and the slot freed.
-    ''' </summary>
-    Public Sub ReadAndProcessGoogleMaps(ByVal yelpthread1 As YelpThread)
-        EndUnavailableJob(yelpthread1)
     End Sub
 
     ' The verifier and sender workers (VerifyEmailSub, SendEmailSub) are in frmMain.23.vb.

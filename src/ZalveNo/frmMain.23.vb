@@ -7,6 +7,18 @@ Namespace ZalveNo
 Partial Public Class frmMain
 
     ''' <summary>
+    ''' Shows a message of the mailbox search, which runs on its own thread, on the main window's
+    ''' thread; the search waits until it is closed.
+    ''' </summary>
+    Public Sub MailBoxMessage(ByVal sText As String, ByVal Style As MsgBoxStyle)
+        If InvokeRequired Then
+            Invoke(New Action(Sub() MailBoxMessage(sText, Style)))
+            Exit Sub
+        End If
+        MsgBox(sText, Style)
+    End Sub
+
+    ''' <summary>
     ''' Verifier worker: checks the queued address (TempTOQ.URL, row TempTOQ.Index) with the
     ''' verifier options of the settings and writes the outcome to its row: image 4 valid or 7
     ''' invalid, the explanation in column 25 and the whole dialogue in ValidationLog.

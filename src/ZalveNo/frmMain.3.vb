@@ -66,15 +66,16 @@ again7:
                                         ' The job reaches the worker as the thread's start
                                         ' argument inside tThread. The MyThread entry added to
                                         ' Threads records the thread, URL and GUID, and that entry
-                                        ' is what counts against ThreadsNum.
+                                        ' is what counts against ThreadsNum. It is added before the thread
+                                        ' starts, so a worker that ends at once still finds it to remove.
                                         Dim t As New Thread(AddressOf ReadAndProcessSEURL)
                                         Dim tThread As YelpThread
                                         tThread.ThreadID = t
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                         ' Example: with ThreadsNum 4 and three threads running,
                                         ' starting this job makes four, so the pass ends. With
@@ -126,8 +127,8 @@ again6:
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                     End If
                                     Exit For
@@ -143,8 +144,8 @@ again6:
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                         If Threads.Count < EESettings.ConnectionSettings.ThreadsNum Then GoTo again6
                                     End If
@@ -160,8 +161,8 @@ again6:
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                         If Threads.Count < EESettings.ConnectionSettings.ThreadsNum Then GoTo again6
                                     End If
@@ -192,8 +193,8 @@ again6:
                                             tThread.TempTOQ = tt
                                             tThread.ThreadGUID = tt.Guid
                                             t.IsBackground = True
-                                            t.Start(tThread)
                                             Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                            t.Start(tThread)
                                             TOQ.Remove(tt)
                                             If Threads.Count >= EESettings.ConnectionSettings.ThreadsNum Then
                                                 Exit For
@@ -223,8 +224,8 @@ again6:
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                         If Threads.Count < EESettings.ConnectionSettings.ThreadsNum Then GoTo again6
                                     End If
@@ -242,8 +243,8 @@ again6:
                                             tThread.TempTOQ = tt
                                             tThread.ThreadGUID = tt.Guid
                                             t.IsBackground = True
-                                            t.Start(tThread)
                                             Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                            t.Start(tThread)
                                             TOQ.Remove(tt)
                                             If Threads.Count >= EESettings.ConnectionSettings.ThreadsNum Then
                                                 Exit For
@@ -269,8 +270,8 @@ again6:
                                             tThread.TempTOQ = tt
                                             tThread.ThreadGUID = tt.Guid
                                             t.IsBackground = True
-                                            t.Start(tThread)
                                             Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                            t.Start(tThread)
                                             TOQ.Remove(tt)
                                             If Threads.Count >= 1 Then
                                                 Exit For
@@ -297,8 +298,8 @@ again6:
                                         tThread.ThreadGUID = tt.Guid
                                         tThread.SE = tt.Type
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         ThreadsSE.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                     End If
                                     Exit For
@@ -313,8 +314,8 @@ again6:
                                         tThread.TempTOQ = tt
                                         tThread.ThreadGUID = tt.Guid
                                         t.IsBackground = True
-                                        t.Start(tThread)
                                         Threads.Add(New MyThread(t, tThread.TempTOQ.URL, tThread.ThreadGUID))
+                                        t.Start(tThread)
                                         TOQ.Remove(tt)
                                         If Threads.Count < EESettings.ConnectionSettings.ThreadsNum Then GoTo again6
                                     End If

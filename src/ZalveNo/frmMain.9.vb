@@ -787,7 +787,7 @@ Namespace ZalveNo
             End If
         End Sub
 
-        Private Sub CompanySearchToolStripMenuItem_Click(sender As Object, e As EventArgs)
+        Private Sub CompanySearchToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CompanySearchToolStripMenuItem.Click
             MenuCompanySearchClick()
         End Sub
     End Class

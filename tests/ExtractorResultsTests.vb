@@ -1,0 +1,406 @@
+Imports System.IO
+Imports System.Reflection
+Imports ZalveNo
+
+''' <summary>
+''' The extractor's results jobs through the main window's own code: a folder search queued by
+''' frmFileSearch and read by BW1 and the file reader, a project saved, cleared and loaded back,
+''' the results context menu's removals and edits, and the exports (text file, Excel and
+''' OpenOffice stand-ins). Each test runs on its own UI thread, where the module code's frmMain is
+''' that thread's default instance of the window.
+''' </summary>
+<Collection("Extractor")>
+Public Class ExtractorResultsTests
+    Implements IDisposable
+
+    Private ReadOnly Temp As String = Path.Combine(Path.GetTempPath(), "zr-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Directory.CreateDirectory(Temp)
+        ' The settings a first start builds (none saved), and the English texts.
+        IO.Directory.CreateDirectory(GetAppDataPath())
+        IO.File.Delete(GetAppDataPath() & "\settings.xml")
+        EESettings = Nothing
+        LoadSettings()
+        LoadDefaults()
+        LCL = Nothing
+        LoadLanguage(EESettings.Langs(0).FileName)
+        EESettings.WelcomeOnStartup = False
+        EESettings.ConnectionSettings.AutoLoadLastProject = False
+        EESettings.LastProjectFile = ""
+        CurrentLicense = _LicenseType.TypeFreeLicense
+        StopButtonPressed = False
+        SyncLock EmailsBuffer
+            EmailsBuffer.Clear()
+        End SyncLock
+        SyncLock TOQ
+            TOQ.Clear()
+        End SyncLock
+        Module1.Emails.Clear()
+        ListEmailsCacheV2.Clear()
+        ListQueueCacheV2.Clear()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WindowsFormsSynchronizationContext.AutoInstall = True
+        CurrentLicense = _LicenseType.TypeFreeLicense
+        Environment.SetEnvironmentVariable("OFFICE_STANDIN_DIR", Nothing)
+        Try
+            Directory.Delete(Temp, True)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>The calling thread's default instance of a form (what the program's code calls frmMain).</summary>
+    Private Shared Function DefaultForm(Of T As Form)() As T
+        Dim forms = GetType(frmMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
+    End Function
+
+    Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
+        Dim m = target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        m.Invoke(target, args)
+    End Sub
+
+    ''' <summary>Pumps the UI thread's messages until the condition holds or the time runs out.</summary>
+    Private Shared Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
+        Dim limit = Now.AddSeconds(seconds)
+        While Now < limit
+            Application.DoEvents()
+            If cond() Then Return True
+            Threading.Thread.Sleep(20)
+        End While
+        Return cond()
+    End Function
+
+    ''' <summary>A results row as the list update makes it: address (column 0), name (2, shown), source page (3).</summary>
+    Private Shared Function Row(email As String, name As String, url As String) As ListEmailsCacheV2Structure
+        Return New ListEmailsCacheV2Structure(0, email, email, "", name, url, "", "Title", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")
+    End Function
+
+    Private Shared Sub FillResults(main As frmMain, ParamArray rows As ListEmailsCacheV2Structure())
+        SyncLock ListEmailsCacheV2
+            ListEmailsCacheV2.AddRange(rows)
+        End SyncLock
+        For Each r In rows
+            Module1.Emails.Add(r.Subitem0)
+        Next
+        main.RecalcVirtualListSize()
+    End Sub
+
+    <Fact>
+    Public Sub FolderSearch_QueuesEveryFile_InSubfolders_AndTheirAddressesReachTheResults()
+        File.WriteAllText(Path.Combine(Temp, "a.txt"), "Write to sales@shop.com for orders, we answer within a working day.")
+        Directory.CreateDirectory(Path.Combine(Temp, "sub"))
+        File.WriteAllText(Path.Combine(Temp, "sub", "b.html"), "<p>Support: <a href=""mailto:help@tools.org"">Help desk</a> - open on weekdays from nine to five.</p>")
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   main.FileNowProcessing = False
+                   Dim dlg As New frmFileSearch
+                   dlg.Show()
+                   dlg.FolderName.Text = Temp
+                   dlg.SubFolders.Checked = True
+                   Invoke(dlg, "OK_Click", dlg, EventArgs.Empty)
+                   ' BW1 lists both files, its end closes the wait window and queues them; the
+                   ' queue reads them one at a time into the e-mails buffer.
+                   Assert.True(WaitFor(Function() EmailsBuffer.Count + ListEmailsCacheV2.Count >= 2 AndAlso Not main.FileNowProcessing AndAlso TOQ.Count = 0))
+                   Assert.False(Application.OpenForms.OfType(Of frmWait).Any(Function(w) w.Visible))
+                   ' The list update drains the buffer into the results.
+                   Dim drain = main.DoListEmailsUpdate(0)
+                   Assert.True(WaitFor(Function() ListEmailsCacheV2.Count = 2))
+                   Assert.Equal({"help@tools.org", "sales@shop.com"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0).OrderBy(Function(s) s))
+                   Assert.Equal(2, ListQueueCacheV2.Count + QueueBuffer2.Count)
+               End Sub, UI.Boxes(boxes), 90)
+        Assert.Empty(boxes)
+    End Sub
+
+    ''' <summary>The main window of this thread, loaded (Load builds its lists), with no search running.</summary>
+    Private Shared Function ShownMain() As frmMain
+        Dim main = DefaultForm(Of frmMain)()
+        main.Show()
+        main.tmrTrial200.Enabled = False
+        ' Under Mono the Windows Forms context posts to the first UI thread the process had (and
+        ' is put back whenever a window is made); the awaits and BW1's completion must come back
+        ' to this test's thread.
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(New FormContext(main))
+        Return main
+    End Function
+
+    ''' <summary>Runs posted work on the thread of the given window.</summary>
+    Private Class FormContext
+        Inherits Threading.SynchronizationContext
+        Private ReadOnly Target As Control
+        Public Sub New(target As Control)
+            Me.Target = target
+        End Sub
+        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
+            Target.BeginInvoke(d, state)
+        End Sub
+        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
+            Target.Invoke(d, state)
+        End Sub
+        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
+            Return Me
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub ListFolderFiles_OnlyTheTopFolderWithoutSubFolders_NothingWhenCancelled()
+        File.WriteAllText(Path.Combine(Temp, "b.txt"), "")
+        File.WriteAllText(Path.Combine(Temp, "a.txt"), "")
+        Directory.CreateDirectory(Path.Combine(Temp, "sub"))
+        File.WriteAllText(Path.Combine(Temp, "sub", "c.txt"), "")
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   Dim v As New frmMainBW1Params With {.FolderName = Temp & "\", .subFolders = False}
+                   Assert.Equal({"a.txt", "b.txt"}, main.ListFolderFiles(v).Select(Function(f) Path.GetFileName(f)))
+                   v.subFolders = True
+                   Assert.Equal({"a.txt", "b.txt", "c.txt"}, main.ListFolderFiles(v).Select(Function(f) Path.GetFileName(f)))
+                   CancelFolderSearch = True
+                   Try
+                       Assert.Null(main.ListFolderFiles(v))
+                   Finally
+                       CancelFolderSearch = False
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Project_SavedClearedByNewProjectAndLoaded_GivesTheSameResults()
+        Dim file = Path.Combine(Temp, "p.zalveno")
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"), Row("b@other.org", "Bob", "http://other.org/team"))
+                   SyncLock TOQ
+                       TOQ.Add(New sToq("http://shop.com/next", 0, TOQ_Types.TypeURLStart, "g1", 1, "garden", sToqMainType.TypeCrawler, New _GlobalRules With {.MaxDepth = 2, .MaxLinks = -1}))
+                   End SyncLock
+                   ListQueueCacheV2.Add(New ListQueueCacheV2Structure(0, "g1", "Queued", "http://shop.com/next", "", "", "", "", "shop.com"))
+                   SeenURLs.Add("http://shop.com/")
+                   main.DomainsCheck(0, "http://shop.com/", Nothing, 0, False)
+                   ProcessedCounter = 7
+                   GlobalTotalSkipped = 2
+                   SER = New sSearchEmailsResult With {.TotalEmails = 2, .TotalPhones = 1}
+                   FormMinuteReport = New MinuteReports
+                   FormMinuteReport.AddMinuteReport(2, 5)
+                   main.TimerTOQ.Enabled = False
+
+                   Assert.True(main.SaveProject(file))
+                   Assert.Equal(file, EESettings.LastProjectFile)
+
+                   ' File > New Project empties it all and forgets the file.
+                   Invoke(main, "ClearAllToolStripMenuItem_Click", main, EventArgs.Empty)
+                   Assert.Equal({0, 0, 0, 0, 0, 0}, {ListEmailsCacheV2.Count, Module1.Emails.Count, TOQ.Count, SeenURLs.Count, Domains.Count, CInt(ProcessedCounter)})
+                   Assert.Equal("", EESettings.LastProjectFile)
+
+                   Dim load = DoLoadProject(file)
+                   Assert.True(WaitFor(Function() load.IsCompleted))
+                   Assert.Equal({"a@shop.com", "b@other.org"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
+                   Assert.Equal("Bob", ListEmailsCacheV2(1).Subitem2)
+                   Assert.Equal(2, main.ListEmails.VirtualListSize)
+                   Assert.True(Module1.Emails.SetEquals({"a@shop.com", "b@other.org"}))
+                   Assert.True(SeenURLs.SetEquals({"http://shop.com/"}))
+                   Assert.Equal({"shop.com"}, Domains.Select(Function(d) d.GetDomain))
+                   Assert.Equal(1L, Domains(0).GetTotalSeen)
+                   ' The queue comes back paused, ready to resume.
+                   Assert.Equal({"http://shop.com/next"}, TOQPrevious.Select(Function(q) q.URL))
+                   Assert.Equal(2, TOQPrevious(0).GlobalRules.MaxDepth)
+                   Assert.True(StopButtonPressed)
+                   Assert.Equal({"g1"}, ListQueueCacheV2.Select(Function(q) q.Name))
+                   Assert.Equal({7L, 2L, 2L, 1L}, {ProcessedCounter, GlobalTotalSkipped, SER.TotalEmails, SER.TotalPhones})
+                   Assert.Equal({2}, FormMinuteReport.GetData.ReportEmails)
+                   Assert.Equal({5}, FormMinuteReport.GetData.ReportUrls)
+                   Assert.Equal(file, EESettings.LastProjectFile)
+               End Sub, UI.Boxes(boxes), 90)
+        Assert.Empty(boxes)
+    End Sub
+
+    <Fact>
+    Public Sub SaveProject_ToAFolderThatCannotBeMade_SaysSoAndKeepsTheLastFile()
+        Dim boxes As New List(Of String)
+        File.WriteAllText(Path.Combine(Temp, "f"), "")
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   EESettings.LastProjectFile = "old.zalveno"
+                   Assert.False(main.SaveProject(Path.Combine(Temp, "f", "p.zalveno")))
+                   Assert.Equal("old.zalveno", EESettings.LastProjectFile)
+               End Sub, UI.Boxes(boxes))
+        Assert.Single(boxes)
+        Assert.StartsWith("Failed to save project:", boxes(0))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveContact_RemovesTheSelectedRows_RemoveAllFromDomain_EveryRowOfTheirDomain()
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "", ""), Row("b@shop.com", "", ""), Row("c@other.org", "", ""), Row("d@shop.com", "", ""))
+                   main.ListEmails.SelectedIndices.Add(1)
+                   Invoke(main, "RemoveContact_Click", main, EventArgs.Empty)
+                   Assert.Equal({"a@shop.com", "c@other.org", "d@shop.com"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
+                   Assert.False(Module1.Emails.Contains("b@shop.com"))
+                   Assert.Equal(3, main.ListEmails.VirtualListSize)
+
+                   main.ListEmails.SelectedIndices.Add(0)
+                   Invoke(main, "MenuRemoveAllFromThisDomain_Click", main.RemoveAllFromDomain, EventArgs.Empty)
+                   Assert.Equal({"c@other.org"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
+                   Assert.True(Module1.Emails.SetEquals({"c@other.org"}))
+               End Sub, UI.Boxes(boxes))
+        Assert.Equal({"2 item(s) removed."}, boxes)
+    End Sub
+
+    <Fact>
+    Public Sub EditContact_WritesTheEditedValuesIntoTheResults()
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", ""), Row("b@shop.com", "Bob", ""))
+                   main.ListEmails.FocusedItem = main.ListEmails.Items(1)
+                   Invoke(main, "EditContact_Click", main, EventArgs.Empty)
+               End Sub,
+               Sub(f)
+                   Dim ed = TryCast(f, frmEditContact)
+                   If ed Is Nothing OrElse Not ed.Visible OrElse ed.Tag IsNot Nothing Then Exit Sub
+                   ed.Tag = "done"
+                   For Each it As ListViewItem In ed.LV.Items
+                       If CInt(it.Tag) = 0 Then it.SubItems(1).Text = "robert@shop.com"
+                       If CInt(it.Tag) = 2 Then it.SubItems(1).Text = "Robert"
+                   Next
+                   ed.OK.PerformClick()
+               End Sub)
+        Assert.Equal({"a@shop.com", "robert@shop.com"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
+        Assert.Equal("Robert", ListEmailsCacheV2(1).Subitem2)
+        Assert.True(Module1.Emails.SetEquals({"a@shop.com", "robert@shop.com"}))
+    End Sub
+
+    <Fact>
+    Public Sub OpenInShell_NothingToOpen_ReturnsFalseWithoutFailing()
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   Assert.False(main.OpenInShell(""))
+                   Assert.False(main.OpenInShell(Path.Combine(Temp, "missing.none")))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FileSave_OneLinePerContact_WithTheChosenFieldsAndSeparator()
+        Dim file = Path.Combine(Temp, "out.csv")
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"), Row("b@other.org", "", "http://other.org/"))
+                   Dim dlg As New frmFileSave
+                   dlg.Show()
+                   dlg.FileName.Text = file
+                   dlg.cmbTypeLine.SelectedIndex = 0
+                   dlg.cmbLineFormat.SelectedIndex = 1
+                   dlg.txtRazdel.Text = ";"
+                   dlg.chkUseQuotes.Checked = True
+                   Invoke(dlg, "OK_Click", dlg, EventArgs.Empty)
+               End Sub, UI.Boxes(boxes))
+        Assert.Equal({"""a@shop.com"";""""", """b@other.org"";"""""}, IO.File.ReadAllLines(file))
+        Assert.Single(boxes)
+        Assert.EndsWith(file, boxes(0))
+    End Sub
+
+    <Fact>
+    Public Sub Excel_WritesTheShownColumnsOfEveryRow_ForAPaidLicence()
+        Environment.SetEnvironmentVariable("OFFICE_STANDIN_DIR", Temp)
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"), Row("b@other.org", "Bob", "http://other.org/"))
+                   CurrentLicense = _LicenseType.ProBusiness
+                   main.SaveToExcelFast()
+               End Sub, UI.Boxes(boxes))
+        Assert.Empty(boxes)
+        Dim book = Directory.GetFiles(Temp, "Book*.csv").Single()
+        Dim lines = IO.File.ReadAllLines(book).Skip(1)
+        Assert.Equal({"a@shop.com,Ann", "b@other.org,Bob"}, lines)
+    End Sub
+
+    <Fact>
+    Public Sub OpenOfficeCalc_MenuItemWritesTheShownColumns()
+        Environment.SetEnvironmentVariable("OFFICE_STANDIN_DIR", Temp)
+        Dim boxes As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"))
+                   CurrentLicense = _LicenseType.ProBusiness
+                   main.ExportToOpenOfficeCalcToolStripMenuItem.PerformClick()
+                   Assert.True(WaitFor(Function() Directory.GetFiles(Temp, "Untitled*.csv").Any(), 10))
+               End Sub, UI.Boxes(boxes))
+        Assert.Empty(boxes)
+        Dim lines = IO.File.ReadAllLines(Directory.GetFiles(Temp, "Untitled*.csv").Single())
+        Assert.Equal("a@shop.com,Ann", lines.Last())
+    End Sub
+
+    <Fact>
+    Public Sub Exports_OnTheFreeLicence_OpenTheRegisterWindowAndWriteNothing()
+        Environment.SetEnvironmentVariable("OFFICE_STANDIN_DIR", Temp)
+        Dim opened As New List(Of String)
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", ""))
+                   main.SaveToExcelFast()
+                   main.SaveToFileClick()
+               End Sub,
+               Sub(f)
+                   If TypeOf f Is frmMain OrElse Not f.Visible OrElse f.Tag IsNot Nothing Then Exit Sub
+                   f.Tag = "seen"
+                   AddHandler f.FormClosed, Sub() f.Tag = Nothing
+                   opened.Add(f.GetType().Name)
+                   f.BeginInvoke(Sub() f.Close())
+               End Sub)
+        Assert.Equal({"frmRegister", "frmRegister"}, opened)
+        Assert.Empty(Directory.GetFiles(Temp, "*.csv"))
+    End Sub
+
+    <Fact>
+    Public Sub CopyToClipboard_EveryRowAsTabSeparatedLine_ForAPaidLicence()
+        Dim text As String = Nothing
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"), Row("b@other.org", "Bob", ""))
+                   CurrentLicense = _LicenseType.ProBusiness
+                   Invoke(main, "MenuCopyToClipboard_Click", main, EventArgs.Empty)
+                   text = Clipboard.GetText()
+               End Sub)
+        Dim lines = text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, lines.Length)
+        Assert.Equal({"a@shop.com", "", "Ann", "http://shop.com/"}, lines(0).Split(ControlChars.Tab).Take(4))
+        Assert.Equal(27, lines(1).Split(ControlChars.Tab).Length)
+    End Sub
+
+    <Fact>
+    Public Sub AutoSave_EveryNMinutesIntoTheOpenProject_AndTheSaveButtonSavesThere()
+        Dim file = Path.Combine(Temp, "auto.zalveno")
+        UI.Run(Sub()
+                   Dim main = ShownMain()
+                   main.tmrAutoSave.Enabled = False
+                   FillResults(main, Row("a@shop.com", "Ann", ""))
+                   EESettings.OtherSettings.ResultsAutoSaveCheck = True
+                   EESettings.OtherSettings.ResultsAutoSaveNum = 2
+                   ' No project file open: nothing to save into.
+                   Invoke(main, "tmrAutoSave_Tick", main, EventArgs.Empty)
+                   Invoke(main, "tmrAutoSave_Tick", main, EventArgs.Empty)
+                   Assert.Empty(Directory.GetFiles(Temp))
+                   EESettings.LastProjectFile = file
+                   Invoke(main, "tmrAutoSave_Tick", main, EventArgs.Empty)
+                   Assert.False(IO.File.Exists(file))
+                   Invoke(main, "tmrAutoSave_Tick", main, EventArgs.Empty)
+                   Assert.True(IO.File.Exists(file))
+                   IO.File.Delete(file)
+                   main.mtSaveProject.PerformClick()
+                   Assert.True(IO.File.Exists(file))
+                   ' A zip holding the entries DoLoadProject reads (names are stored as plain text).
+                   Dim raw = Text.Encoding.ASCII.GetString(IO.File.ReadAllBytes(file))
+                   Assert.StartsWith("PK", raw)
+                   For Each en In {"TOQ.xml", "TOQPrevious.xml", "Domains.xml", "Emails.xml", "SeenURLs.xml", "EmailsListview.xml", "QueueListview.xml",
+                                   "MinuteReportEmails.xml", "MinuteReportIDs.xml", "MinuteReportUrls.xml", "OtherSettings.xml", "ColumnWidth.xml"}
+                       Assert.Contains(en, raw)
+                   Next
+               End Sub)
+    End Sub
+End Class
