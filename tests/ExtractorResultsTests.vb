@@ -6,8 +6,7 @@ Imports ZalveNo
 ''' The extractor's results jobs through the main window's own code: a folder search queued by
 ''' frmFileSearch and read by BW1 and the file reader, a project saved, cleared and loaded back,
 ''' the results context menu's removals and edits, and the exports (text file, Excel and
-''' OpenOffice stand-ins). Each test runs on its own UI thread, where the module code's frmMain is
-''' that thread's default instance of the window.
+''' OpenOffice stand-ins).
 ''' </summary>
 <Collection("Extractor")>
 Public Class ExtractorResultsTests
@@ -17,32 +16,10 @@ Public Class ExtractorResultsTests
 
     Public Sub New()
         Directory.CreateDirectory(Temp)
-        ' The settings a first start builds (none saved), and the English texts.
-        IO.Directory.CreateDirectory(GetAppDataPath())
-        IO.File.Delete(GetAppDataPath() & "\settings.xml")
-        EESettings = Nothing
-        LoadSettings()
-        LoadDefaults()
-        LCL = Nothing
-        LoadLanguage(EESettings.Langs(0).FileName)
-        EESettings.WelcomeOnStartup = False
-        EESettings.ConnectionSettings.AutoLoadLastProject = False
-        EESettings.LastProjectFile = ""
-        CurrentLicense = _LicenseType.TypeFreeLicense
-        StopButtonPressed = False
-        SyncLock EmailsBuffer
-            EmailsBuffer.Clear()
-        End SyncLock
-        SyncLock TOQ
-            TOQ.Clear()
-        End SyncLock
-        Module1.Emails.Clear()
-        ListEmailsCacheV2.Clear()
-        ListQueueCacheV2.Clear()
+        Reset()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        WindowsFormsSynchronizationContext.AutoInstall = True
         CurrentLicense = _LicenseType.TypeFreeLicense
         Environment.SetEnvironmentVariable("OFFICE_STANDIN_DIR", Nothing)
         Try
@@ -50,28 +27,6 @@ Public Class ExtractorResultsTests
         Catch
         End Try
     End Sub
-
-    ''' <summary>The calling thread's default instance of a form (what the program's code calls frmMain).</summary>
-    Private Shared Function DefaultForm(Of T As Form)() As T
-        Dim forms = GetType(frmMain).Assembly.GetType("My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Return CType(forms.GetType().GetProperty(GetType(T).Name).GetValue(forms), T)
-    End Function
-
-    Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
-        Dim m = target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
-        m.Invoke(target, args)
-    End Sub
-
-    ''' <summary>Pumps the UI thread's messages until the condition holds or the time runs out.</summary>
-    Private Shared Function WaitFor(cond As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
-        Dim limit = Now.AddSeconds(seconds)
-        While Now < limit
-            Application.DoEvents()
-            If cond() Then Return True
-            Threading.Thread.Sleep(20)
-        End While
-        Return cond()
-    End Function
 
     ''' <summary>A results row as the list update makes it: address (column 0), name (2, shown), source page (3).</summary>
     Private Shared Function Row(email As String, name As String, url As String) As ListEmailsCacheV2Structure
@@ -114,37 +69,6 @@ Public Class ExtractorResultsTests
                End Sub, UI.Boxes(boxes), 90)
         Assert.Empty(boxes)
     End Sub
-
-    ''' <summary>The main window of this thread, loaded (Load builds its lists), with no search running.</summary>
-    Private Shared Function ShownMain() As frmMain
-        Dim main = DefaultForm(Of frmMain)()
-        main.Show()
-        main.tmrTrial200.Enabled = False
-        ' Under Mono the Windows Forms context posts to the first UI thread the process had (and
-        ' is put back whenever a window is made); the awaits and BW1's completion must come back
-        ' to this test's thread.
-        WindowsFormsSynchronizationContext.AutoInstall = False
-        Threading.SynchronizationContext.SetSynchronizationContext(New FormContext(main))
-        Return main
-    End Function
-
-    ''' <summary>Runs posted work on the thread of the given window.</summary>
-    Private Class FormContext
-        Inherits Threading.SynchronizationContext
-        Private ReadOnly Target As Control
-        Public Sub New(target As Control)
-            Me.Target = target
-        End Sub
-        Public Overrides Sub Post(d As Threading.SendOrPostCallback, state As Object)
-            Target.BeginInvoke(d, state)
-        End Sub
-        Public Overrides Sub Send(d As Threading.SendOrPostCallback, state As Object)
-            Target.Invoke(d, state)
-        End Sub
-        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
-            Return Me
-        End Function
-    End Class
 
     <Fact>
     Public Sub ListFolderFiles_OnlyTheTopFolderWithoutSubFolders_NothingWhenCancelled()

@@ -30,10 +30,11 @@ Public Module UI
         Work.Add(
             Sub()
                 Dim tm As New Timer With {.Interval = 100}
+                Dim seen As New HashSet(Of Form)
                 AddHandler tm.Tick, Sub()
-                                        If onForm Is Nothing Then Exit Sub
                                         For Each f In Application.OpenForms.Cast(Of Form).ToList()
-                                            onForm(f)
+                                            seen.Add(f)
+                                            If onForm IsNot Nothing Then onForm(f)
                                         Next
                                     End Sub
                 tm.Start()
@@ -42,14 +43,39 @@ Public Module UI
                 Catch ex As Exception
                     err = ex
                 End Try
+                seen.UnionWith(Application.OpenForms.Cast(Of Form))
+                HoldTimers(seen)
                 tm.Dispose()
                 For Each f In Application.OpenForms.Cast(Of Form).ToList()
                     f.Dispose()
                 Next
                 done.Set()
             End Sub)
-        If Not done.Wait(seconds * 1000) Then Throw New TimeoutException("UI action did not end")
+        If Not done.Wait(seconds * 1000) Then
+            Throw New TimeoutException("UI action did not end; open: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name & If(f.Visible, "", " (hidden)"))))
+        End If
         If err IsNot Nothing Then Throw New Exception("UI action failed", err)
+    End Sub
+
+    ''' <summary>
+    ''' A timer whose handler awaits turns itself back on when the handler ends, even on a closed
+    ''' window: the forms' timers are held off until none has come back for 1.5 s, so that a window
+    ''' of this run takes nothing from the next run's lists.
+    ''' </summary>
+    Private Sub HoldTimers(forms As IEnumerable(Of Form))
+        Dim timers = forms.SelectMany(Function(f) f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+                                          Where(Function(fi) fi.FieldType Is GetType(Timer)).Select(Function(fi) CType(fi.GetValue(f), Timer))).
+                           Where(Function(t) t IsNot Nothing).ToList()
+        If timers.Count = 0 Then Exit Sub
+        Dim quiet = Now
+        While (Now - quiet).TotalSeconds < 1.5
+            For Each t In timers.Where(Function(x) x.Enabled)
+                t.Enabled = False
+                quiet = Now
+            Next
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
     End Sub
 
     ''' <summary>The text of a message box, or Nothing for any other form.</summary>

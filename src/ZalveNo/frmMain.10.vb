@@ -99,6 +99,7 @@ Partial Public Class frmMain
     Private Sub RedownloadURLToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RedownloadURLToolStripMenuItem.Click
         If ListQueue.FocusedItem IsNot Nothing Then
             TOQ.Insert(0, New sToq(ListQueueCacheV2(ListQueue.FocusedItem.Index).Subitem1, 0, TOQ_Types.TypeURLNext, ListQueueCacheV2(ListQueue.FocusedItem.Index).Name, 1, "", sToqMainType.TypeUnknown, Nothing, Nothing))
+            TimerTOQ.Enabled = True
         End If
     End Sub
 
