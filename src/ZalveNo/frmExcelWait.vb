@@ -1,9 +1,14 @@
 Namespace ZalveNo
 ''' <summary>
-''' A small window without buttons that shows progress text in Label1 while a long step runs;
-''' the caller closes it.
+''' The wait window (frmWait) with its own caption and text, shown while an export writes its rows; the caller
+''' closes it.
 ''' </summary>
 Public Class frmExcelWait
+    Inherits frmWait
 
+    Public Sub New()
+        Text = "Export"
+        Label1.Text = "Please wait..."
+    End Sub
 End Class
 End Namespace

@@ -1,9 +1,14 @@
 Namespace ZalveNo
 ''' <summary>
-''' A small window without buttons that shows progress text in Label1 while a long step runs;
-''' the caller closes it.
+''' The wait window (frmWait) with its own caption and text, shown while a stop relabels the
+''' queue; the caller closes it.
 ''' </summary>
 Public Class frmStopProcessing
+    Inherits frmWait
 
+    Public Sub New()
+        Text = "Stopping"
+        Label1.Text = "Please wait..."
+    End Sub
 End Class
 End Namespace

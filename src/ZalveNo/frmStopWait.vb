@@ -1,9 +1,14 @@
 Namespace ZalveNo
 ''' <summary>
-''' A small window without buttons that shows progress text in Label1 while a long step runs;
-''' the caller closes it.
+''' The wait window (frmWait) with its own caption and text, shown while a stop waits for the running workers; the caller
+''' closes it.
 ''' </summary>
 Public Class frmStopWait
+    Inherits frmWait
 
+    Public Sub New()
+        Text = "Stopping"
+        Label1.Text = "Stopping the search, please wait..."
+    End Sub
 End Class
 End Namespace
