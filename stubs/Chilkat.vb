@@ -132,6 +132,17 @@ Namespace Chilkat
         Friend Function Describe(ex As Exception) As String
             Return ex.GetType().Name & ": " & ex.Message
         End Function
+        ''' <summary>Ends a session (LOGOUT or QUIT) and frees the client: "" when it ended cleanly, else why not.</summary>
+        Friend Function EndSession(service As MailService) As String
+            Try
+                If service.IsConnected Then service.Disconnect(True)
+                Return ""
+            Catch ex As Exception
+                Return Describe(ex)
+            Finally
+                service.Dispose()
+            End Try
+        End Function
     End Module
 
     ''' <summary>IMAP client: Ssl is TLS from the start, StartTls upgrades a plain connection. A fetch
@@ -277,16 +288,10 @@ Namespace Chilkat
         Public Function Disconnect() As Boolean
             Folder = Nothing
             If Client Is Nothing Then Return True
-            Try
-                If Client.IsConnected Then Client.Disconnect(True)
-                Return True
-            Catch ex As Exception
-                LastErrorText = Describe(ex)
-                Return False
-            Finally
-                Client.Dispose()
-                Client = Nothing
-            End Try
+            Dim err = EndSession(Client)
+            Client = Nothing
+            If err <> "" Then LastErrorText = err
+            Return err = ""
         End Function
     End Class
 
@@ -376,16 +381,10 @@ Namespace Chilkat
         Public Function Pop3EndSession() As Boolean
             Uids = Nothing
             If Client Is Nothing Then Return True
-            Try
-                If Client.IsConnected Then Client.Disconnect(True)
-                Return True
-            Catch ex As Exception
-                LastErrorText = Describe(ex)
-                Return False
-            Finally
-                Client.Dispose()
-                Client = Nothing
-            End Try
+            Dim err = EndSession(Client)
+            Client = Nothing
+            If err <> "" Then LastErrorText = err
+            Return err = ""
         End Function
     End Class
 End Namespace
