@@ -72,6 +72,17 @@ Public Module Extractor
         Return main
     End Function
 
+    ''' <summary>Puts rows into the results as a list update would, and shows them.</summary>
+    Public Sub FillResults(main As frmMain, ParamArray rows As ListEmailsCacheV2Structure())
+        SyncLock ListEmailsCacheV2
+            ListEmailsCacheV2.AddRange(rows)
+        End SyncLock
+        For Each r In rows
+            Module1.Emails.Add(r.Subitem0)
+        Next
+        main.RecalcVirtualListSize()
+    End Sub
+
     ''' <summary>Calls a form's own (private) handler or method by name.</summary>
     Public Sub Invoke(target As Object, method As String, ParamArray args As Object())
         Dim m = target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)

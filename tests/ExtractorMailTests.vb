@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports System.Text
 Imports ZalveNo
 
@@ -48,16 +47,6 @@ Public Class ExtractorMailTests
     Private Shared Function Row(image As Integer, email As String, name As String) As ListEmailsCacheV2Structure
         Return New ListEmailsCacheV2Structure(image, email, email, "", name, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")
     End Function
-
-    Private Shared Sub FillResults(main As frmMain, ParamArray rows As ListEmailsCacheV2Structure())
-        SyncLock ListEmailsCacheV2
-            ListEmailsCacheV2.AddRange(rows)
-        End SyncLock
-        For Each r In rows
-            Module1.Emails.Add(r.Subitem0)
-        Next
-        main.RecalcVirtualListSize()
-    End Sub
 
     Private Shared Function Results() As String()
         Return ListEmailsCacheV2.Select(Function(r) r.Subitem0).OrderBy(Function(s) s).ToArray()

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ZalveNo
 
 ''' <summary>
@@ -32,16 +31,6 @@ Public Class ExtractorResultsTests
     Private Shared Function Row(email As String, name As String, url As String) As ListEmailsCacheV2Structure
         Return New ListEmailsCacheV2Structure(0, email, email, "", name, url, "", "Title", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "")
     End Function
-
-    Private Shared Sub FillResults(main As frmMain, ParamArray rows As ListEmailsCacheV2Structure())
-        SyncLock ListEmailsCacheV2
-            ListEmailsCacheV2.AddRange(rows)
-        End SyncLock
-        For Each r In rows
-            Module1.Emails.Add(r.Subitem0)
-        Next
-        main.RecalcVirtualListSize()
-    End Sub
 
     <Fact>
     Public Sub FolderSearch_QueuesEveryFile_InSubfolders_AndTheirAddressesReachTheResults()
