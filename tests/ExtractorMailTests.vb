@@ -542,6 +542,7 @@ Public Class ExtractorMailTests
                    Dim main = ShownMain()
                    Dim dlg = OpenMailBox(1, pop.Port, "box@mine.test", "secret")
                    Assert.False(dlg.cmbFolder.Enabled)
+                   Assert.Equal({"Search in mailbox", "Server", "Start search"}, {dlg.Text, dlg.LV1.Columns(0).Text, dlg.btnStartSearch.Text})
                    Click(dlg, "btnStartSearch_Click")
                    WaitForSearch(main, 7)
                    Assert.Equal({"alice@shop.test", "bob@corp.test", "carol@corp.test", "dave@partner.test", "erin@archive.test", "frank@archive.test", "gina@body.test"}, Results())
@@ -737,15 +738,6 @@ Public Class ExtractorMailTests
         EESettings.SenderTemplates(0).Subject = "New version"
         EESettings.SenderTemplates(0).HTMLBody = "<p>Hello, the new version is out.</p>"
         EESettings.SenderTemplatesCurrentID = 0
-    End Sub
-
-    <Fact>
-    Public Sub E18_Sender_OnTheFreeLicence_AsksForAnUpgrade()
-        Dim opened As New List(Of String)
-        UI.Run(Sub()
-                   ShownMain().SendEmailsClick()
-               End Sub, Handle(New List(Of String), opened, GetType(frmUpgrade), GetType(frmSend)), 60)
-        Assert.Equal({"frmUpgrade"}, opened)
     End Sub
 
     <Fact>

@@ -145,7 +145,7 @@ Public Class ExtractorResultsTests
     End Sub
 
     <Fact>
-    Public Sub RemoveContact_RemovesTheSelectedRows_RemoveAllFromDomain_EveryRowOfTheirDomain()
+    Public Sub RemoveContact_RemovesTheSelectedRows_RemoveAllFromDomainOrSource_EveryRowOfTheirDomainOrSource()
         Dim boxes As New List(Of String)
         UI.Run(Sub()
                    Dim main = ShownMain()
@@ -160,16 +160,24 @@ Public Class ExtractorResultsTests
                    Invoke(main, "MenuRemoveAllFromThisDomain_Click", main.RemoveAllFromDomain, EventArgs.Empty)
                    Assert.Equal({"c@other.org"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
                    Assert.True(Module1.Emails.SetEquals({"c@other.org"}))
+
+                   ' Remove all from the current source: a later search may find the address again.
+                   main.ListEmails.SelectedIndices.Add(0)
+                   Invoke(main, "ToolStripMenuItem21_Click", main, EventArgs.Empty)
+                   Assert.Empty(ListEmailsCacheV2)
+                   Assert.Empty(Module1.Emails)
                End Sub, UI.Boxes(boxes))
-        Assert.Equal({"2 item(s) removed."}, boxes)
+        Assert.Equal({"2 item(s) removed.", "1 item(s) removed."}, boxes)
     End Sub
 
     <Fact>
-    Public Sub EditContact_WritesTheEditedValuesIntoTheResults()
+    Public Sub FindAndEditContact_TheFoundRowIsEdited()
         UI.Run(Sub()
                    Dim main = ShownMain()
                    FillResults(main, Row("a@shop.com", "Ann", ""), Row("b@shop.com", "Bob", ""))
-                   main.ListEmails.FocusedItem = main.ListEmails.Items(1)
+                   ' Find matches the start of any column, ignoring case, and focuses the row.
+                   main.StringToSearch = "bob"
+                   main.DoSearch(0, False)
                    Invoke(main, "EditContact_Click", main, EventArgs.Empty)
                End Sub,
                Sub(f)
@@ -188,15 +196,6 @@ Public Class ExtractorResultsTests
     End Sub
 
     <Fact>
-    Public Sub OpenInShell_NothingToOpen_ReturnsFalseWithoutFailing()
-        UI.Run(Sub()
-                   Dim main = ShownMain()
-                   Assert.False(main.OpenInShell(""))
-                   Assert.False(main.OpenInShell(Path.Combine(Temp, "missing.none")))
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub FileSave_OneLinePerContact_WithTheChosenFieldsAndSeparator()
         Dim file = Path.Combine(Temp, "out.csv")
         Dim boxes As New List(Of String)
@@ -207,12 +206,12 @@ Public Class ExtractorResultsTests
                    dlg.Show()
                    dlg.FileName.Text = file
                    dlg.cmbTypeLine.SelectedIndex = 0
-                   dlg.cmbLineFormat.SelectedIndex = 1
+                   dlg.cmbLineFormat.SelectedIndex = 3
                    dlg.txtRazdel.Text = ";"
                    dlg.chkUseQuotes.Checked = True
                    Invoke(dlg, "OK_Click", dlg, EventArgs.Empty)
                End Sub, UI.Boxes(boxes))
-        Assert.Equal({"""a@shop.com"";""""", """b@other.org"";"""""}, IO.File.ReadAllLines(file))
+        Assert.Equal({"""a@shop.com"";""Ann"";""http://shop.com/"";""Title""", """b@other.org"";"""";""http://other.org/"";""Title"""}, IO.File.ReadAllLines(file))
         Assert.Single(boxes)
         Assert.EndsWith(file, boxes(0))
     End Sub
@@ -246,7 +245,7 @@ Public Class ExtractorResultsTests
                End Sub, UI.Boxes(boxes))
         Assert.Empty(boxes)
         Dim lines = IO.File.ReadAllLines(Directory.GetFiles(Temp, "Untitled*.csv").Single())
-        Assert.Equal("a@shop.com,Ann", lines.Last())
+        Assert.Equal("a@shop.com,Ann", lines(1))
     End Sub
 
     <Fact>

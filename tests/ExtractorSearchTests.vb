@@ -100,6 +100,9 @@ Public Class ExtractorSearchTests
                    Assert.Equal({"/", "/a.html", "/b.html", "/c.html"}, Web.Requests.OrderBy(Function(s) s))
                    ' The queue shows each page read.
                    Assert.Equal(4, ListQueueCacheV2.Where(Function(r) r.Subitem1.StartsWith(Web.Base)).Count() + QueueBuffer2.Where(Function(q) q.Subitem1.StartsWith(Web.Base)).Count())
+                   ' The minute timer brings the Log tab's charts up to date.
+                   Invoke(main, "tmrMinute_Tick", main, EventArgs.Empty)
+                   Assert.Equal("Urls Processed: 4", main.ChartUrls.Series(0).Points(0).Label)
                End Sub, UI.Boxes(boxes), 120)
         Assert.Empty(boxes)
     End Sub
@@ -183,15 +186,14 @@ Public Class ExtractorSearchTests
                                                                           d.txtKey.Text = "rose nursery"
                                                                           d.cmbCountry.SelectedItem = "Worldwide"
                                                                           For Each itm As ListViewItem In d.lvEngines.Items
-                                                                              itm.Checked = (itm.ImageKey = "Google")
+                                                                              itm.Checked = (itm.ImageKey = "Google" OrElse itm.ImageKey = "Bing")
                                                                           Next
                                                                           d.btnOK.PerformClick()
                                                                       End Sub)
                    Dim found = Results(main)
                    Assert.Equal({"orders@rose-nursery.com"}, found)
-                   ' Only Google was asked, for the keywords, through the proxy.
-                   Assert.All(Proxied(), Sub(u) Assert.StartsWith("http://www.google.com/search?q=rose+nursery", u))
-                   Assert.NotEmpty(Proxied())
+                   ' Only the checked engines were asked, for the keywords, through the proxy.
+                   Assert.Equal({"http://www.bing.com/search?q=rose+nursery", "http://www.google.com/search?q=rose+nursery"}, Proxied().Select(Function(u) u.Substring(0, u.IndexOf("&"))).Distinct().OrderBy(Function(u) u))
                    Assert.Equal(0, Web.Count("/deeper.html"))
                End Sub, Nothing, 120)
     End Sub

@@ -252,11 +252,11 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Licence_FreeIsTheTrial_ExportsAskForAKey_TheVerifierOpens_SendingAsksForAnUpgrade()
+    Public Sub E19_Licence_FreeIsTheTrial_ExportsAndSendingAskForAKey_TheVerifierOpens()
         Assert.Equal(CInt(_LicenseType.TypeFreeLicense), CInt(LICENSE_TYPES.LICENSE_TRIAL))
-        Assert.Equal(_UpgradeNag.UpgradeRecommended, ShowUpgradeNag(EU_TypeUpgradeAttempt.TypeSendEmails, CurrentLicense))
         Assert.Equal(_UpgradeNag.NoUpgrade, ShowUpgradeNag(LICENSE_TYPES.LICENSE_TRIAL, CurrentLicense))
         Assert.Equal(_UpgradeNag.RegistrationReccommended, ShowUpgradeNag(LICENSE_TYPES.LICENSE_TRIAL, _LicenseType.TypeUnregistered))
+        Assert.Equal(_UpgradeNag.NoUpgrade, ShowUpgradeNag(LICENSE_TYPES.LICENSE_TRIAL, _LicenseType.ProPersonal))
         Dim texts As New List(Of String), opened As New List(Of String)
         UI.Run(Sub()
                    Dim m = NewMain()
@@ -265,7 +265,7 @@ Public Class ExtractorSettingsTests
                    m.VerifyEmailsClick()
                    m.SendEmailsClick()
                End Sub, Mine(CloseOthers(opened, texts)))
-        Assert.Equal({"frmRegister", "frmRegister", "frmVerify", "frmUpgrade"}, opened)
+        Assert.Equal({"frmRegister", "frmRegister", "frmVerify", "frmRegister"}, opened)
         Assert.Empty(texts)
     End Sub
 

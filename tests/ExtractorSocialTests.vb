@@ -377,7 +377,7 @@ Public Class ExtractorSocialTests
                                     Return "<html><head><script type=""application/ld+json"">{""@type"":""Person"",""name"":""Jane Baker"",""address"":{""addressLocality"":""Springfield""}}</script></head>" &
                                            "<body><div data-pnref=""work""><ul><li><div><div><a href=""http://" & site.Host & "/jane-site"">Jane's Bakery</a></div></div></li></ul></div>" & Filler & "</body></html>"
                                 Case "http://www.facebook.com/profile.php?id=1001"
-                                    Return "<html><body>Joe" & Filler & "</body></html>"
+                                    Return "<html><body>Joe <a href=""tel:+15551234567"">Call</a>" & Filler & "</body></html>"
                                 Case "/jane-site"
                                     Return "<html><body>Bread orders: jane@janes-bakery.com" & Filler & "</body></html>"
                             End Select
@@ -387,6 +387,7 @@ Public Class ExtractorSocialTests
             EESettings.FBExternal = True
             EESettings.FBMaxDepth = 0
             EESettings.FBMaxURLs = -1
+            EESettings.OtherSettings.ExtractPhones = True
             Dim boxes As New List(Of String)
             Dim stage = 0
             Dim extracted As Task(Of Boolean) = Nothing
@@ -399,6 +400,9 @@ Public Class ExtractorSocialTests
                        Assert.True(WaitFor(Function() ListQueueCacheV2.Where(Function(r) r.Subitem1.Contains("facebook")).Count() = 2, 20))
                        Assert.Equal(profiles, ListQueueCacheV2.Select(Function(r) r.Subitem1).Where(Function(u) u.Contains("facebook")))
                        Assert.True(WaitFor(Function() Found().Contains("jane@janes-bakery.com"), 40))
+                       ' Only with e-mail: Joe's profile gives a phone and no e-mail, so nothing.
+                       Assert.True(WaitFor(Function() Threads.Count = 0 AndAlso TOQ.Count = 0, 20))
+                       Assert.Equal({"jane@janes-bakery.com"}, Found())
                    End Sub, Sub(f)
                              UI.Boxes(boxes)(f)
                              Dim fb = TryCast(f, frmFacebook)
@@ -410,7 +414,7 @@ Public Class ExtractorSocialTests
                                  Invoke(fb, "txtAddress_KeyPress", fb.txtAddress, New KeyPressEventArgs(ChrW(13)))
                              ElseIf stage = 1 AndAlso page.Contains("jane.baker") Then
                                  stage = 2
-                                 extracted = fb.DoExtraction(True, False, False)
+                                 extracted = fb.DoExtraction(True, True, False)
                                  fb.Close()
                              End If
                          End Sub, 90)

@@ -10,7 +10,7 @@ Imports ZalveNo
 Public Class ExtractorStartTests
 
     <Fact>
-    Public Sub E1_Start_ShowsMainWindowInEnglish_AndClosingSavesSettings()
+    Public Sub E1_Start_ShowsMainWindowInEnglish_AndFileQuitSavesSettings()
         ' The only test that runs the extractor's Main: its splash and main window each run a message loop.
         Dim file = Module1.GetAppDataPath() & "\settings.xml"
         If IO.File.Exists(file) Then IO.File.Delete(file)
@@ -30,7 +30,7 @@ Public Class ExtractorStartTests
                    ' Closed ends the process (End); this process lives on, so that handler is left out.
                    Dim closed = GetType(frmMain).GetMethod("frmMain_Closed", BindingFlags.NonPublic Or BindingFlags.Instance)
                    RemoveHandler m.Closed, DirectCast([Delegate].CreateDelegate(GetType(EventHandler), m, closed), EventHandler)
-                   m.Close()
+                   m.MenuQuit.PerformClick()
                End Sub, 90)
 
         Assert.Empty(texts)

@@ -185,6 +185,7 @@ Public Class LauncherJobTests
         Assert.True(licencesShown)
         Assert.Single(texts)
         Assert.StartsWith(GetText("ToolNotFound", -1), texts(0))
+        Assert.EndsWith(vbCrLf & IO.Path.Combine(Application.StartupPath, "ZalveNo Email Verifier.exe"), texts(0))
         Assert.Null(frmMainInstance)
         LoadSettings()
         Assert.Equal("", Settings1.Login)

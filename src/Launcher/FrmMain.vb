@@ -68,7 +68,7 @@ Public Class FrmMain
             MsgBox(Translations.GetText("ToolAlreadyRunning", -1), MsgBoxStyle.Information)
             Exit Sub
         End If
-        Dim path As String = Application.StartupPath & "\" & exeName
+        Dim path As String = IO.Path.Combine(Application.StartupPath, exeName)
         If Not IO.File.Exists(path) Then
             MsgBox(Translations.GetText("ToolNotFound", -1) & vbCrLf & path, MsgBoxStyle.Exclamation)
             Exit Sub

@@ -160,9 +160,10 @@ Module Module1
             Log.Write("Started at " & Settings1.HWID & " " & Settings1.ComputerName)
 
             ' Each pass asks for a login if none is saved, shows the splash, activates and loads
-            ' licences; the loop ends after the main window closes, after a non-credential error,
-            ' or when the login dialog is cancelled, and invalid credentials clear Login so the
-            ' next pass asks again.
+            ' licences; the loop ends when the main window closes (unless Change account cleared
+            ' the login, which starts another pass), after a non-credential error, or when the
+            ' login dialog is cancelled, and invalid credentials clear Login so the next pass asks
+            ' again.
             Do
                 If Settings1.Login = "" Then
                     Dim f As New FrmLogin

@@ -1,7 +1,8 @@
 Namespace ZalveNo
 ''' <summary>
-''' With no explicit values, the members number 0 to 12 in declaration order. TypeFreeLicense is 0,
-''' the value of an unset variable. Inserting a member would renumber every member after it.
+''' With no explicit values, the members number 0 to 11 in declaration order. TypeFreeLicense is 0,
+''' the value of an unset variable, and TypeTrialLicense is another name for it. Inserting a member
+''' would renumber every member after it.
 ''' </summary>
 Public Enum _LicenseType
     TypeFreeLicense
@@ -15,8 +16,8 @@ Public Enum _LicenseType
     BasicBusiness
     UltimatePersonal
     UltimateBusiness
-    TypeTrialLicense = TypeFreeLicense
     TypeUnregistered
+    TypeTrialLicense = TypeFreeLicense
 End Enum
 
 Public Enum _URLType

@@ -614,6 +614,19 @@ Partial Module Module1
                     Else
                         StartYahooSearch(SESearchArray(i).URL, sKey, GlobalRules)
                     End If
+                Case "Bing"
+                    If Not LVSE Is Nothing Then
+                        For Each LVMember As ListViewItem In LVSE.Items
+                            If LVMember.Checked = True Then
+                                If LVMember.ImageKey = "Bing" Then
+                                    StartBINGSearch(SESearchArray(i).URL, sKey, GlobalRules)
+                                    Exit For
+                                End If
+                            End If
+                        Next
+                    Else
+                        StartBINGSearch(SESearchArray(i).URL, sKey, GlobalRules)
+                    End If
 
             End Select
 

@@ -389,6 +389,10 @@ Partial Module Module1
             Dim CurrentTotal As Long = 0
             ManualEmailsFound = ""
 
+            ' Facebook extraction "only with e-mail" / "only with phone": a page without the value
+            ' asked for (type 0 e-mail, type 2 phone) adds nothing.
+            If (GR.FBOnlyWithEmail OrElse GR.FBOnlyWithPhone) AndAlso Not ((GR.FBOnlyWithEmail AndAlso pEmailNames.Exists(Function(m) m.Type = 0)) OrElse (GR.FBOnlyWithPhone AndAlso pEmailNames.Exists(Function(m) m.Type = 2))) Then pEmailNames.Clear()
+
             For Each em As EmailAndName In pEmailNames
 
                 ' The domain rule is a plain substring test on the value. With MustBeFromDomain

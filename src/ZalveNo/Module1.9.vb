@@ -189,14 +189,14 @@ Partial Module Module1
 
     ''' <summary>
     ''' Decides what a user with licence Lic gets when opening the feature Attempt: blocked,
-    ''' foreign-machine and unregistered keys are asked to register; Lite licences and the
-    ''' free licence (for sending) are offered an upgrade; all others open the feature. The free
+    ''' foreign-machine and unregistered keys, and the free licence for sending, are asked to
+    ''' register; Lite licences are offered an upgrade; all others open the feature. The free
     ''' licence opens the verifier, which caps it at 100 addresses itself.
     ''' </summary>
     Public Function ShowUpgradeNag(ByVal Attempt As Integer, ByVal Lic As _LicenseType) As _UpgradeNag
         Select Case Lic
             Case _LicenseType.TypeFreeLicense
-                If Attempt = EU_TypeUpgradeAttempt.TypeSendEmails Then Return _UpgradeNag.UpgradeRecommended
+                If Attempt = EU_TypeUpgradeAttempt.TypeSendEmails Then Return _UpgradeNag.RegistrationReccommended
                 Return _UpgradeNag.NoUpgrade
             Case _LicenseType.TypeBlockedKey, _LicenseType.TypeActivatedOnDifferentMachine, _LicenseType.TypeUnregistered
                 Return _UpgradeNag.RegistrationReccommended

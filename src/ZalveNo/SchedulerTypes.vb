@@ -28,5 +28,7 @@ Public Structure _GlobalRules
     Public DisableExternal As Boolean
     Public WhoisMode As Integer
     Public GMCompaniesOnly As Boolean
+    Public FBOnlyWithEmail As Boolean
+    Public FBOnlyWithPhone As Boolean
 End Structure
 End Namespace

@@ -113,7 +113,8 @@ Public Class frmFacebook
     ''' Extraction of the open page: every link to a profile of the page's site (profile.php?id=
     ''' or a one-part path such as /jane.doe) is queued once as a TypeFBNext job; NewSearch clears
     ''' the results first. Profiles are read one at a time (ReadAndProcessFacebook), which follows
-    ''' their work links to websites when the extraction settings follow external links. With no
+    ''' their work links to websites when the extraction settings follow external links; with
+    ''' OnlyWithEmail or OnlyWithPhone a page adds its contacts only if it has that value. With no
     ''' profile on the page, it says so and returns False, so the caller keeps its dialog open.
     ''' </summary>
     Public Async Function DoExtraction(ByVal NewSearch As Boolean, ByVal OnlyWithEmail As Boolean, ByVal OnlyWithPhone As Boolean) As Task(Of Boolean)
@@ -123,7 +124,7 @@ Public Class frmFacebook
         Uri.TryCreate(WB1.Address, UriKind.Absolute, pageUri)
         If sSource <> "" AndAlso pageUri IsNot Nothing Then
             If NewSearch Then ClearALL(False)
-            Dim GR As New _GlobalRules
+            Dim GR As New _GlobalRules With {.FBOnlyWithEmail = OnlyWithEmail, .FBOnlyWithPhone = OnlyWithPhone}
             If EESettings.FBExternal Then
                 GR.MaxDepth = EESettings.FBMaxDepth
                 GR.MaxLinks = EESettings.FBMaxURLs

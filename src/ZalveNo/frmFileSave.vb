@@ -113,17 +113,17 @@ Public Class frmFileSave
                 Case 0
                     For Each Eml As ListEmailsCacheV2Structure In ListEmailsCacheV2
                         st = ""
-                        ' Format 3 writes Subitem0, 1, 2 and 4, skipping Subitem3, just as the
-                        ' preview takes the title from SubItems(4).
+                        ' Formats 1 to 3 add the name (Subitem2), the URL (Subitem3) and the title
+                        ' (Subitem5), the columns the preview takes.
                         Select Case cmbLineFormat.SelectedIndex
                             Case 0
                                 st = uq & Eml.Subitem0 & uq
                             Case 1
-                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem1 & uq
+                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem2 & uq
                             Case 2
-                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem1 & uq & txtRazdel.Text & uq & Eml.Subitem2 & uq
+                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem2 & uq & txtRazdel.Text & uq & Eml.Subitem3 & uq
                             Case 3
-                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem1 & uq & txtRazdel.Text & uq & Eml.Subitem2 & uq & txtRazdel.Text & uq & Eml.Subitem4 & uq
+                                st = uq & Eml.Subitem0 & uq & txtRazdel.Text & uq & Eml.Subitem2 & uq & txtRazdel.Text & uq & Eml.Subitem3 & uq & txtRazdel.Text & uq & Eml.Subitem5 & uq
                             Case 4
                                 st = ""
                                 ' Format 4 writes all 26 subitems, 0 to 25, each followed by the
@@ -237,7 +237,7 @@ Public Class frmFileSave
 
     ''' <summary>
     ''' Builds the preview text from up to five records. The list columns map as follows: SubItems 0
-    ''' is the address, 1 the name, 2 the URL, 4 the title and 5 the keywords. Any exception is
+    ''' is the address, 2 the name, 3 the URL, 5 the title and 6 the keywords. Any exception is
     ''' swallowed, which leaves the previous preview in place.
     ''' </summary>
     Sub RefreshExample()
@@ -259,10 +259,10 @@ Public Class frmFileSave
             If ListEmails.Items.Count >= 5 Then
                 For i = 0 To 4
                     Example(i).Email = ListEmails.Items(i).SubItems(0).Text
-                    Example(i).Name = ListEmails.Items(i).SubItems(1).Text
-                    Example(i).SourceURL = ListEmails.Items(i).SubItems(2).Text
-                    Example(i).SourceTitle = ListEmails.Items(i).SubItems(4).Text
-                    Example(i).Keywords = ListEmails.Items(i).SubItems(5).Text
+                    Example(i).Name = ListEmails.Items(i).SubItems(2).Text
+                    Example(i).SourceURL = ListEmails.Items(i).SubItems(3).Text
+                    Example(i).SourceTitle = ListEmails.Items(i).SubItems(5).Text
+                    Example(i).Keywords = ListEmails.Items(i).SubItems(6).Text
                 Next
             Else
                 For i = 0 To 4

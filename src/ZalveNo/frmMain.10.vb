@@ -240,7 +240,7 @@ Partial Public Class frmMain
                 For Each item In ToRemove2
                     ListEmailsCacheV2.Remove(item)
                     RecalcVirtualListSize()
-                    Emails.RemoveWhere(Function(p) p = item.Subitem3)
+                    Emails.RemoveWhere(Function(p) p = item.Subitem0)
                 Next
                 RecalcStatus()
                 MsgBox(i & " item(s) removed.", MsgBoxStyle.Information)

@@ -113,6 +113,20 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Answers FindItemWithText for both virtual lists: the first row from e.StartIndex whose text,
+    ''' or with e.IncludeSubItemsInSearch any column's text, begins with e.Text, ignoring case.
+    ''' </summary>
+    Private Sub List_SearchForVirtualItem(sender As Object, e As SearchForVirtualItemEventArgs) Handles ListEmails.SearchForVirtualItem, ListQueue.SearchForVirtualItem
+        Dim lv As ListView = DirectCast(sender, ListView)
+        For i As Integer = Math.Max(0, e.StartIndex) To lv.VirtualListSize - 1
+            For Each s As ListViewItem.ListViewSubItem In lv.Items(i).SubItems
+                If s.Text.StartsWith(e.Text, StringComparison.CurrentCultureIgnoreCase) Then e.Index = i : Exit Sub
+                If Not e.IncludeSubItemsInSearch Then Exit For
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Empties the current project: found contacts, queue, seen URLs, domains, counters and the
     ''' pending list buffers, then refreshes the status bar.
     ''' </summary>

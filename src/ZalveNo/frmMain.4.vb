@@ -213,7 +213,7 @@ Partial Public Class frmMain
                 oobCol = 0
                 For Each column As DataColumn In dt.Columns
                     oobCol += 1
-                    Sheet.getCellByPosition(oobCol - 1, oobRow + 1).setformula(drow(column.ColumnName))
+                    Sheet.getCellByPosition(oobCol - 1, oobRow).setformula(drow(column.ColumnName))
                 Next
                 nCount += 1
 
@@ -570,7 +570,7 @@ Partial Public Class frmMain
         End Try
     End Sub
 
-    Private Sub MenuQuit_Click(sender As Object, e As EventArgs)
+    Private Sub MenuQuit_Click(sender As Object, e As EventArgs) Handles MenuQuit.Click
         Me.Close()
     End Sub
 

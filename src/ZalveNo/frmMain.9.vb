@@ -213,6 +213,7 @@ Namespace ZalveNo
                 Module1.FormMinuteReport.AddMinuteReport(Module1.ThisMinuteEmailsFound, Module1.ThisMinuteUrlsFound)
                 Module1.ThisMinuteEmailsFound = 0
                 Module1.ThisMinuteUrlsFound = 0
+                ShowChartsWrapper()
             Catch ex As Exception
             End Try
         End Sub
