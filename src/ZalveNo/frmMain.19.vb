@@ -118,7 +118,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub List_SearchForVirtualItem(sender As Object, e As SearchForVirtualItemEventArgs) Handles ListEmails.SearchForVirtualItem, ListQueue.SearchForVirtualItem
         Dim lv As ListView = DirectCast(sender, ListView)
-        For i As Integer = Math.Max(0, e.StartIndex) To lv.VirtualListSize - 1
+        For i As Integer = e.StartIndex To lv.VirtualListSize - 1
             For Each s As ListViewItem.ListViewSubItem In lv.Items(i).SubItems
                 If s.Text.StartsWith(e.Text, StringComparison.CurrentCultureIgnoreCase) Then e.Index = i : Exit Sub
                 If Not e.IncludeSubItemsInSearch Then Exit For
