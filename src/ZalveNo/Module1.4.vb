@@ -323,6 +323,25 @@ Partial Module Module1
     End Function
 
     ''' <summary>
+    ''' Sends an initialized built-in browser through the proxy (the Twitter and Facebook windows);
+    ''' a refusal is shown.
+    ''' </summary>
+    Public Sub SetBrowserProxy(ByVal WB1 As CefSharp.WinForms.ChromiumWebBrowser, ByVal _Proxy As System.Net.WebProxy)
+        'Create proxy dictionary
+        'https://github.com/cefsharp/CefSharp/issues/2287
+
+        Dim proxy As New Dictionary(Of String, Object) From {
+            {"mode", "fixed_servers"},
+            {"server", String.Format("{0}://{1}:{2}", _Proxy.Address.Scheme, _Proxy.Address.Host, _Proxy.Address.Port)}
+        }
+
+        Dim errorMessage As String = Nothing
+        If WB1.GetBrowser().GetHost().RequestContext.SetPreference("proxy", proxy, errorMessage) = False Then
+            MsgBox(errorMessage, MsgBoxStyle.Exclamation)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Returns the input unchanged.
     ''' </summary>
     Public Function ProcessDemoString(ByVal sText As String) As String

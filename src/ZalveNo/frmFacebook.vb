@@ -58,16 +58,7 @@ Public Class frmFacebook
     End Sub
 
     Private Sub WB1_IsBrowserInitializedChanged(sender As Object, e As IsBrowserInitializedChangedEventArgs) Handles WB1.IsBrowserInitializedChanged
-        If e.IsBrowserInitialized AndAlso _Proxy IsNot Nothing Then
-            Dim proxy As New Dictionary(Of String, Object) From {
-                {"mode", "fixed_servers"},
-                {"server", String.Format("{0}://{1}:{2}", _Proxy.Address.Scheme, _Proxy.Address.Host, _Proxy.Address.Port)}
-            }
-            Dim errorMessage As String = Nothing
-            If WB1.GetBrowser().GetHost().RequestContext.SetPreference("proxy", proxy, errorMessage) = False Then
-                MsgBox(errorMessage, MsgBoxStyle.Exclamation)
-            End If
-        End If
+        If e.IsBrowserInitialized AndAlso _Proxy IsNot Nothing Then SetBrowserProxy(WB1, _Proxy)
     End Sub
 
     Private Sub WB1_AddressChanged(sender As Object, e As AddressChangedEventArgs) Handles WB1.AddressChanged

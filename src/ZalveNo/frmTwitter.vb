@@ -230,20 +230,7 @@ Public Class frmTwitter
     End Class
 
     Private Sub WB1_IsBrowserInitializedChanged(sender As Object, e As IsBrowserInitializedChangedEventArgs) Handles WB1.IsBrowserInitializedChanged
-        If e.IsBrowserInitialized AndAlso _Proxy IsNot Nothing Then
-            'Create proxy dictionary
-            'https://github.com/cefsharp/CefSharp/issues/2287
-
-            Dim proxy As New Dictionary(Of String, Object) From {
-                {"mode", "fixed_servers"},
-                {"server", String.Format("{0}://{1}:{2}", _Proxy.Address.Scheme, _Proxy.Address.Host, _Proxy.Address.Port)}
-            }
-
-            Dim errorMessage As String = Nothing
-            If WB1.GetBrowser().GetHost().RequestContext.SetPreference("proxy", proxy, errorMessage) = False Then
-                MsgBox(errorMessage, MsgBoxStyle.Exclamation)
-            End If
-        End If
+        If e.IsBrowserInitialized AndAlso _Proxy IsNot Nothing Then SetBrowserProxy(WB1, _Proxy)
     End Sub
 #End Region
 
