@@ -315,8 +315,8 @@ Namespace Chilkat
             Return True
         End Function
 
-        Private Function Open(login As Boolean) As Boolean
-            If Client IsNot Nothing AndAlso Client.IsConnected AndAlso (Not login OrElse Client.IsAuthenticated) Then Return True
+        Private Function Open() As Boolean
+            If Client IsNot Nothing AndAlso Client.IsConnected AndAlso Client.IsAuthenticated Then Return True
             Try
                 If Client Is Nothing OrElse Not Client.IsConnected Then
                     If Client IsNot Nothing Then Client.Dispose()
@@ -327,7 +327,7 @@ Namespace Chilkat
                     If p <= 0 Then p = If(PopSsl AndAlso Not (Pop3Stls OrElse StartTLS), 995, 110)
                     Client.Connect(MailHost, p, options)
                 End If
-                If login AndAlso Not Client.IsAuthenticated Then
+                If Not Client.IsAuthenticated Then
                     Client.Authenticate(PopUsername, PopPassword)
                     Uids = Nothing
                 End If
@@ -338,16 +338,16 @@ Namespace Chilkat
             End Try
         End Function
 
-        ''' <summary>Checks that the POP3 server can be reached (no login), then closes the connection.</summary>
+        ''' <summary>Checks that the POP3 server can be reached and takes the login, then closes the connection.</summary>
         Public Function VerifyPopConnection() As Boolean
             LastErrorText = ""
-            If Not Open(False) Then Return False
+            If Not Open() Then Return False
             Return Pop3EndSession()
         End Function
 
         Public Function GetUidls() As StringArray
             LastErrorText = ""
-            If Not Open(True) Then Return Nothing
+            If Not Open() Then Return Nothing
             Try
                 Uids = Client.GetMessageUids()
                 Dim result As New StringArray
@@ -363,7 +363,7 @@ Namespace Chilkat
 
         Public Function FetchEmail(uidl As String) As Email
             LastErrorText = ""
-            If Not Open(True) Then Return Nothing
+            If Not Open() Then Return Nothing
             Try
                 If Uids Is Nothing Then Uids = Client.GetMessageUids()
                 Dim index = Uids.IndexOf(uidl)

@@ -42,6 +42,7 @@ Public Module Extractor
         CurrentLicense = _LicenseType.TypeFreeLicense
         StopButtonPressed = False
         EmailsFoundThisSession = 0
+        ThisMinuteUrlsFound = 0
         For Each l As Collections.IList In New Collections.IList() {EmailsBuffer, TOQ, DomainBlockQueue, QueueBuffer2, QueueUpdateBuffer}
             SyncLock l
                 l.Clear()

@@ -592,14 +592,16 @@ Public Class ExtractorMailTests
         Dim opened As New List(Of String)
         UI.Run(Sub()
                    ShownMain()
-                   ' POP checks only that the server answers; IMAP logs in.
+                   ' POP and IMAP both log in.
+                   OpenMailBox(1, pop.Port, "box@mine.test", "secret").CheckConnection()
                    OpenMailBox(1, pop.Port, "box@mine.test", "wrong").CheckConnection()
                    OpenMailBox(0, imap.Port, "box@mine.test", "wrong").CheckConnection()
                    OpenMailBox(1, 1, "box@mine.test", "secret").CheckConnection()
                    OpenMailBox(0, 1, "me@gmail.invalid", "secret", "imap.gmail.invalid").CheckConnection()
                End Sub, Handle(texts, opened, GetType(frmGmail)), 90)
-        Assert.Equal({LCL(67), LCL(68), LCL(68), LCL(68)}, texts)
+        Assert.Equal({LCL(67), LCL(68), LCL(68), LCL(68), LCL(68)}, texts)
         Assert.Equal({"frmGmail"}, opened)
+        Assert.True(pop.Saw("PASS wrong"))
         Assert.True(imap.Saw("LOGIN box@mine.test wrong"))
     End Sub
 

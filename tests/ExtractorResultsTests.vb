@@ -172,15 +172,20 @@ Public Class ExtractorResultsTests
 
     <Fact>
     Public Sub FindAndEditContact_TheFoundRowIsEdited()
+        Dim boxes As New List(Of String)
+        Dim answer = UI.Boxes(boxes)
         UI.Run(Sub()
                    Dim main = ShownMain()
                    FillResults(main, Row("a@shop.com", "Ann", ""), Row("b@shop.com", "Bob", ""))
                    ' Find matches the start of any column, ignoring case, and focuses the row.
                    main.StringToSearch = "bob"
                    main.DoSearch(0, False)
+                   ' Find next past the last row says so and keeps the found row.
+                   main.MenuFindNext.PerformClick()
                    Invoke(main, "EditContact_Click", main, EventArgs.Empty)
                End Sub,
                Sub(f)
+                   answer(f)
                    Dim ed = TryCast(f, frmEditContact)
                    If ed Is Nothing OrElse Not ed.Visible OrElse ed.Tag IsNot Nothing Then Exit Sub
                    ed.Tag = "done"
@@ -193,6 +198,7 @@ Public Class ExtractorResultsTests
         Assert.Equal({"a@shop.com", "robert@shop.com"}, ListEmailsCacheV2.Select(Function(r) r.Subitem0))
         Assert.Equal("Robert", ListEmailsCacheV2(1).Subitem2)
         Assert.True(Module1.Emails.SetEquals({"a@shop.com", "robert@shop.com"}))
+        Assert.Equal({LCL(163)}, boxes)
     End Sub
 
     <Fact>

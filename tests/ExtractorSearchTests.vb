@@ -100,9 +100,9 @@ Public Class ExtractorSearchTests
                    Assert.Equal({"/", "/a.html", "/b.html", "/c.html"}, Web.Requests.OrderBy(Function(s) s))
                    ' The queue shows each page read.
                    Assert.Equal(4, ListQueueCacheV2.Where(Function(r) r.Subitem1.StartsWith(Web.Base)).Count() + QueueBuffer2.Where(Function(q) q.Subitem1.StartsWith(Web.Base)).Count())
-                   ' The minute timer brings the Log tab's charts up to date.
-                   Invoke(main, "tmrMinute_Tick", main, EventArgs.Empty)
-                   Assert.Equal("Urls Processed: 4", main.ChartUrls.Series(0).Points(0).Label)
+                   ' The end of the run brings the Log tab's charts up to date: totals and pages per minute.
+                   Assert.True(WaitFor(Function() main.ChartUrls.Series(0).Points.Any(Function(p) p.Label = "Urls Processed: 4"), 10))
+                   Assert.Equal(4, main.ChartEmailsUrlsThreads.Series(1).Points.Sum(Function(p) p.YValue))
                End Sub, UI.Boxes(boxes), 120)
         Assert.Empty(boxes)
     End Sub

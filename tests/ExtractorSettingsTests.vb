@@ -169,6 +169,8 @@ Public Class ExtractorSettingsTests
                    Using f As New frmRegister
                        f.Show()
                        Application.DoEvents()
+                       ' The offer opens the purchase page (no browser here: the error names the page).
+                       f.Button10.PerformClick()
                        f.txtRegKey.Text = " ABCD-1234 " & vbTab
                        f.btnValidate.PerformClick()
                        caption = frmMainCaption()
@@ -185,9 +187,10 @@ Public Class ExtractorSettingsTests
                        a.Button1.PerformClick()
                    End Using
                End Sub, Mine(UI.Boxes(texts)))
+        Assert.EndsWith(vbCrLf & "https://www.mailscout.example/pricing.htm", texts(0))
         Assert.Equal({"Sorry, but your registration key is invalid. Please visit https://vendor.example/ and purchase a license.",
                       "Failed to activate the ZalveNo. Please check your Firewall and anti-virus settings.",
-                      "Failed to reset license key."}, texts)
+                      "Failed to reset license key."}, texts.Skip(1))
         Assert.Equal("", EESettings.sKey)
         Assert.Equal(_LicenseType.TypeFreeLicense, CurrentLicense)
         Assert.Equal(_ReplyFromDownloaderType.ConnectionError, ReplyFromDownloader)

@@ -97,6 +97,7 @@ Partial Module Module1
                 End Using
                 result.sData = ms.ToArray()
             End Using
+            Threading.Interlocked.Increment(ThisMinuteUrlsFound)
             If KeepBytesOnly Then
                 result.sText = ""
             Else

@@ -444,11 +444,13 @@ FirstLevelZero:
         RS.FormTotalVerified = "Emails Verified: " + CStr(VerifiedCounter)
 
         ' The run counts as finished only when TOQ is empty, every worker thread is done and no
-        ' file is being processed. Then the controls are re-enabled and the minute timer stops.
+        ' file is being processed. Then the controls are re-enabled, the interval still open is
+        ' reported and drawn, and the minute timer stops.
         If (Ubound1 = 0 AndAlso AllThreadsComplete() = True) And FileNowProcessing = False Then
 
             RS.FormStatus1Text = LCL(154)
             EnableDisable(True)
+            If tmrMinute.Enabled Then tmrMinute_Tick(tmrMinute, EventArgs.Empty)
             tmrMinute.Enabled = False
 
         Else

@@ -115,11 +115,11 @@ Partial Public Class frmMain
 					End If
 					' FindItemWithText with True also looks in subitems and matches text that
 					' begins with StringToSearch, scanning forward from FocusedIndex.
-					Dim found As ListViewItem = ListEmails.FindItemWithText(StringToSearch, True, FocusedIndex)
+					Dim found As ListViewItem = If(FocusedIndex < ListEmails.Items.Count, ListEmails.FindItemWithText(StringToSearch, True, FocusedIndex), Nothing)
 					If found Is Nothing Then
 						' The search does not wrap around. When no match lies below the start row,
-						' the localized LCL(163) message is shown and the selection is left
-						' unchanged.
+						' or the start row lies past the last row, the localized LCL(163) message is
+						' shown and the selection is left unchanged.
 						MsgBox(LCL(163), MsgBoxStyle.Information)
 						Exit Sub
 					End If
@@ -143,7 +143,7 @@ Partial Public Class frmMain
 						Catch
 						End Try
 					End If
-					Dim found As ListViewItem = ListQueue.FindItemWithText(StringToSearch, True, FocusedIndex)
+					Dim found As ListViewItem = If(FocusedIndex < ListQueue.Items.Count, ListQueue.FindItemWithText(StringToSearch, True, FocusedIndex), Nothing)
 					If found Is Nothing Then
 						MsgBox(LCL(163), MsgBoxStyle.Information)
 						Exit Sub

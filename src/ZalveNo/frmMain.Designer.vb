@@ -1512,7 +1512,7 @@ Partial Class frmMain
         '
         'tmrMinute
         '
-        Me.tmrMinute.Enabled = True
+        Me.tmrMinute.Enabled = False
         Me.tmrMinute.Interval = 20000
         '
         'Button1

@@ -22,9 +22,9 @@ Public Class frmRegister
     End Sub
 
     Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
-        ' There is no Else, so unregistered users get the purchase page and then the upgrade link,
-        ' while all others get only the upgrade link.
-        If CurrentLicense = _LicenseType.TypeUnregistered Then
+        ' The two Lite licences get their upgrade link from GoOpenUpgradeLink; every other licence
+        ' gets the purchase page, and GoOpenUpgradeLink then opens nothing for it.
+        If Not (CurrentLicense = _LicenseType.TypeLiteBusinessLicense Or CurrentLicense = _LicenseType.TypeLitePersonalLicense) Then
             VisitZalveNo(_URLType.PurchasePage)
         End If
 
