@@ -333,14 +333,14 @@ Module Module1
     End Function
 
     ''' <summary>
-    ''' Divides DpiX by 100, so 96 DPI gives 0.96 and 144 DPI gives 1.44; if graphics cannot be
+    ''' Divides DpiX by 96, so 96 DPI gives 1.0 and 144 DPI gives 1.5; if graphics cannot be
     ''' created or DpiX is 0 the factor is 1.0.
     ''' </summary>
     Public Function GetScalingFactor(frm As RadForm) As Double
         Dim DX As Double = 0
         Try
             Using gr As Graphics = frm.CreateGraphics
-                DX = gr.DpiX / 100.0F
+                DX = gr.DpiX / 96.0F
             End Using
         Catch
         End Try
@@ -355,7 +355,7 @@ Module Module1
         Dim DX As Double = 0
         Try
             Using gr As Graphics = frm.CreateGraphics
-                DX = gr.DpiX / 100.0F
+                DX = gr.DpiX / 96.0F
             End Using
         Catch
         End Try
