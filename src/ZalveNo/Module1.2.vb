@@ -132,14 +132,14 @@ Partial Module Module1
             ' The exclusion list is a single comma-separated string. The next line appends more
             ' entries to it with &= rather than starting a new value.
             .URLCantContainText = ".3g2,.3gp,.3gp2,.3gpp,.3gpp2,.ace,.ani,.arc,.arj,.asf,.asx,.avi,.bh,.bin,.bing.,.bmp,.cab,.cla,.class,.css,.dat,.drv,.exe,.f4v,.flv,.gif,.google.,.gtp,.gz,.h264,.ico,.jar,.jpeg,.jpg,.js,.lha,.m4v,.mid,.mkv,.mod,.moov,.mov,.mp2,.mp3,.mp4,.mpeg,.mpg,.mts,.pdf,.png,.rar,.riff,.rm,.rmi,.spl,.srt,.stl,.swf,.tar,.tif,.tiff,.vcd,.vid,.vob,.wav,.wm,.wmv,.xbm,.yahoo.,.yuv,.z,.zip,addreply.php,altavista.com,answers.com,ask.com,baidu.com,dictionary.reference.com,doubleclick,editpost.php,formmail.php,fraud,go.mail.ru,googleadservices.com,javascript,msn.com,nova.rambler.ru,pms.php,print.php,profil.php,report.php,scam,spam,usercp.php,www.w3.org,yandex.,.dmg,.webp"
-            .URLCantContainText &= "r.search.aol.com,.aol.com/aol/video,.aol.com/search,.microsoft.com,adblock.,/aol/settings,/aol/image/,/aol/image,oidc.search.aol.com,/aol/video,/login?,/share.php?,/sharer.php?,/dk?st,/update.bml?,/share?url,twitter.com/share?,ri.search.aol.com,identity/login.bml?,.doc,backurl="
+            .URLCantContainText &= ",r.search.aol.com,.aol.com/aol/video,.aol.com/search,.microsoft.com,adblock.,/aol/settings,/aol/image/,/aol/image,oidc.search.aol.com,/aol/video,/login?,/share.php?,/sharer.php?,/dk?st,/update.bml?,/share?url,twitter.com/share?,ri.search.aol.com,identity/login.bml?,.doc,backurl="
         End With
 
         With EESettings.EmailFilter
             ' The e-mail exclusion list is held the same way, as one comma-separated string
             ' extended by the following line.
             .EMailCantContainText = "-join,...@,.apps.messenger.live.com,.gif,.google.com,.googlegroups.com,.htm,.html,.jpeg,.jpg,.php,.png,@cc.com,@company.com,@example.com,@fraudtest.com,@yourdomain,@youremail.com,@yourname.com,abuse,abuse.net,antispam,anydomain,anyone@,bugraq,cc.com,company.com,daemon,email.com,example.com,ezine,fidonet,fraud,fraudtest.com,illegel.com,junk,listme,listserv,mailer-daemon,majordomo,mediaone.net,noreply,nospam,notice,ours.com,postmaster,privacy,remove,removeme,ripoff,scam,spam,spamcop,spamcop.net,subscribe,unsubscribe,username,your@email.com,yourdomain,youremail.com,yourname,yourname.com,.webp,rating@mail.ru"
-            .EMailCantContainText &= "lodash@,zepto@,react-dom@,sa-min@,0.0.0-68@,hls@,root@,@0.0,0.0@,@1.,@0.,eurnzd@,gbpjpy@,eurcad@,gbpcad@,gbpaud@,gbpusd@,0.0.0,@4.,@1.,@2.,@3.,@5.,@6.,@7.,@8.,@9.,@0.,.content@,@filterempty.,dev@sample.example,react@,@sentry"
+            .EMailCantContainText &= ",lodash@,zepto@,react-dom@,sa-min@,0.0.0-68@,hls@,root@,@0.0,0.0@,@1.,@0.,eurnzd@,gbpjpy@,eurcad@,gbpcad@,gbpaud@,gbpusd@,0.0.0,@4.,@1.,@2.,@3.,@5.,@6.,@7.,@8.,@9.,@0.,.content@,@filterempty.,dev@sample.example,react@,@sentry"
         End With
 
         With EESettings.OtherSettings
