@@ -6,6 +6,11 @@ Partial Module Module1
     ''' </summary>
     Dim fd As Single
 
+    ''' <summary>
+    ''' One generator shared by every call of GetRandom, seeded once from the system clock.
+    ''' </summary>
+    Private ReadOnly SharedRandom As New System.Random()
+
 #End Region
 
 #Region "Default Settings"
@@ -244,7 +249,8 @@ Partial Module Module1
         fd = Microsoft.VisualBasic.Timer()
         ' Timer returns seconds since midnight as a Single, so fractional seconds such as 0.5 are
         ' honoured.
-        Do While Microsoft.VisualBasic.Timer < fd + seconds
+        ' Elapsed time is taken modulo one day, so a wait across midnight still ends.
+        Do While (Microsoft.VisualBasic.Timer - fd + 86400) Mod 86400 < seconds
             Application.DoEvents()
         Loop
     End Sub
@@ -333,7 +339,8 @@ Partial Module Module1
             ' StartUrl must be absolute. Otherwise the Uri constructor throws, the empty Catch
             ' swallows it, and the result is False.
             Dim uri2 As New Uri(StartUrl)
-            If URLtoCheck.Contains(uri2.Host) Then
+            Dim uri1 As New Uri(URLtoCheck)
+            If uri1.Host = uri2.Host OrElse uri1.Host.EndsWith("." & uri2.Host) Then
                 Return True
             End If
 
@@ -498,12 +505,14 @@ Partial Module Module1
     ' Time
     ' Sometimes we need to extract part for different times, not fixed
     Public Function GetRandom(Min As Integer, Max As Integer) As Integer
-        ' A new Random is created on every call, seeded from the system clock.
+        ' One shared Random, seeded once from the system clock, is used by every call.
         Randomize()
-        Dim Generator As System.Random = New System.Random()
+        Dim Generator As System.Random = SharedRandom
         ' The upper bound is exclusive: GetRandom(1, 5) returns 1 to 4. If Max is less than Min,
         ' Next throws.
-        Return Generator.Next(Min, Max)
+        SyncLock Generator
+            Return Generator.Next(Min, Max)
+        End SyncLock
     End Function
 
     ' Release 1.0.0.26
