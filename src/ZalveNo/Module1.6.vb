@@ -621,7 +621,7 @@ Partial Module Module1
     End Function
     ''' <summary>
     ''' Adds "&amp;sk=about" to a "profile.php?" link. Otherwise it inserts "/about" before the
-    ''' query and collapses every "//" into "/". Example: "a/b/?c" becomes "a/b//about?c" and then
+    ''' query and collapses the "//" left before "about" into "/". Example: "a/b/?c" becomes "a/b//about?c" and then
     ''' "a/b/about?c". A link with no "?" is returned unchanged.
     ''' </summary>
     Public Function MakeAboutSection(s As String) As String
@@ -632,8 +632,8 @@ Partial Module Module1
             If pos Then
                 Dim LeftSide As String = Mid(s, 1, pos - 1)
                 Dim RightSide As String = Mid(s, pos + 1, Len(s) - pos)
-                s = LeftSide & "/about?" & RightSide
-                s = Replace(s, "//", "/")
+                s = LeftSide & "/about?"
+                s = Replace(s, "//about?", "/about?") & RightSide
             End If
         End If
         Return s
