@@ -96,10 +96,12 @@ Partial Module Module1
                         Using ms As Stream = entry.Open()
                             Dim reader As System.Xml.XmlDictionaryReader = System.Xml.XmlDictionaryReader.CreateTextReader(ms, New System.Xml.XmlDictionaryReaderQuotas())
                             Dim ser As New System.Runtime.Serialization.DataContractSerializer(GetType(List(Of sDomains)))
+                            Dim nDomains = DirectCast(ser.ReadObject(reader, True), List(Of sDomains))
                             SyncLock Domains
-                                ' Domains is replaced by the deserialized list, unlike the queue
-                                ' entries, which append to an existing list.
-                                Domains = DirectCast(ser.ReadObject(reader, True), List(Of sDomains))
+                                ' Domains has its contents replaced by the deserialized items, unlike
+                                ' the queue entries, which append to an existing list.
+                                Domains.Clear()
+                                Domains.AddRange(nDomains)
                             End SyncLock
                             reader.Close()
                             reader.Dispose()
