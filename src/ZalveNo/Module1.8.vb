@@ -26,7 +26,7 @@ Partial Module Module1
             ' an entry between them.
             SyncLock EmailsBuffer
                 If Not Emails.Contains(FC.id) Then
-                    If EmailsBuffer.Find(Function(e) e.Email = FC.email) Is Nothing Then
+                    If EmailsBuffer.Find(Function(e) e.Email = Email) Is Nothing Then
                         EmailsBuffer.Add(New sListEmails(Email, FC.name, FC.website, FC.work, "", "", FC.keyword, IIf(Email = "", 7, 0), "", "", "", FC.address, "", FC.phone, "", FC.memberslikes, FC.id, FC.gender, FC.availability, FC.birthday, FC.content, FC.shares, FC.comments, FC.pagename, FC.groupname, FC.type))
                         ' SER keeps the total across calls, while res counts only this call's
                         ' additions.
