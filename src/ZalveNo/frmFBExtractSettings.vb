@@ -82,7 +82,7 @@ Public Class frmFBExtractSettings
     Private Sub chkFollowExternal_CheckedChanged(sender As Object, e As EventArgs) Handles chkFollowExternal.CheckedChanged
         If chkFollowExternal.Checked Then
             cmbDepth.Enabled = True
-            txtDepth.Enabled = True
+            txtDepth.Enabled = (cmbDepth.SelectedIndex <> 0)
             txtMaximumURLs.Enabled = True
             RadioButton1.Enabled = True
             RadioButton2.Enabled = True
@@ -146,6 +146,16 @@ Public Class frmFBExtractSettings
         EESettings.FBFollowPosts = chkFBFollowPosts.Checked
         EESettings.FBFollowWebsites = CInt(chkFollowWebsites.Checked)
 
+        EESettings.FBLastCombo = cmbDepth.SelectedIndex
+        EESettings.FBMaxDepth = txtDepth.Text
+        EESettings.FBMaxURLs = txtMaximumURLs.Text
+        EESettings.FBCollectUiD = chkCollectPersonalInfo.Checked
+        EESettings.FBExternal = chkFollowExternal.Checked
+        EESettings.FBFollowMethod = If(RadioButton1.Checked, 0, 1)
+        EESettings.FBFollowAboutURLs = CheckBox2.Checked
+        EESettings.FBFollowPageURLs = CheckBox3.Checked
+        EESettings.FBFollowGroupURLs = CheckBox4.Checked
+
         Dim wc As New CookieAwareWebClient
 
         Dim sLogin As String = "https://api.facebook.com/method/auth.login?format=json&email={USEREMAIL}&password={USERPASSWORD}&generate_session_cookies=1&error_detail_type=button_with_disabled&machine_id=EAnHV3r4sl0wrkMiwK8iyQUm{MILLI}&locale=en_US&client_country_code=US&fb_api_req_friendly_name=authenticate&access_token=YOUR_APP_ID%7CYOUR_APP_SECRET"
@@ -163,7 +173,7 @@ Public Class frmFBExtractSettings
 
         Try
 
-            bytdownload = wc.DownloadData(sLogin)
+            bytdownload = Await Task.Run(Function() wc.DownloadData(sLogin))
             result = System.Text.Encoding.UTF8.GetString(bytdownload)
 
         Catch ex As Exception
@@ -173,6 +183,10 @@ Public Class frmFBExtractSettings
             End If
 
             Exit Function
+
+        Finally
+
+            wc.Dispose()
 
         End Try
 
