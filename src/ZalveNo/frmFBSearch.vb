@@ -291,8 +291,9 @@ Contin3:
         End If
 
         If RadioKeyword.Checked = True Then
-            ' An empty keyword returns without closing the dialog and without saving anything.
-            If txtSearchString.Text = "" Then
+            ' An empty keyword or no chosen search type returns without closing the dialog and
+            ' without saving anything.
+            If txtSearchString.Text = "" Or cmbKeywordType.SelectedIndex = -1 Then
                 Exit Sub
             End If
             Dim searchUrl As String = ""
@@ -312,7 +313,7 @@ Contin3:
                 Case 5
                     searchUrl = "https://www.facebook.com/search/events/?q={KEY}"
             End Select
-            searchUrl = Replace(searchUrl, "{KEY}", txtSearchString.Text)
+            searchUrl = Replace(searchUrl, "{KEY}", Uri.EscapeDataString(txtSearchString.Text))
             PrepareFacebook()
             frmMain.StartFBKeywordSearch(searchUrl)
 
@@ -344,6 +345,7 @@ Contin3:
             End If
             frmFacebook.Timer2.Enabled = True
             frmFacebook.Timer1.Enabled = True
+            EESettings.FBLastMode = 2
         End If
 
         Close()
