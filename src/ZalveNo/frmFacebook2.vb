@@ -159,6 +159,10 @@ Public Class frmFacebook2
 
             Exit Sub
 
+        Finally
+
+            CD.Dispose()
+
         End Try
 
         LoginResult = JsonConvert.DeserializeObject(Of _FBLoginResult)(res)
@@ -479,6 +483,10 @@ Public Class frmFacebook2
             End If
 
             Exit Sub
+
+        Finally
+
+            CD.Dispose()
 
         End Try
 
