@@ -90,13 +90,13 @@ Public Class frmFileSave
         ' With no path chosen the click does nothing and the dialog stays open.
         If FileName.Text = "" Then Exit Sub
 
-        Dim file As System.IO.StreamWriter
-        ' Append is False, so an existing file is overwritten. The file is opened before the Try,
-        ' so a failure here is not handled by the Catch below.
-        file = My.Computer.FileSystem.OpenTextFileWriter(FileName.Text, False)
+        Dim file As System.IO.StreamWriter = Nothing
+        ' Append is False, so an existing file is overwritten. The file is opened inside the Try,
+        ' so a failure here is handled by the Catch below.
         Dim st, a As String, i, t As Integer
 
         Try
+            file = My.Computer.FileSystem.OpenTextFileWriter(FileName.Text, False)
             Dim uq As String
             ' uq wraps every field. With quotes on and separator ",", the address a@x and name Ann
             ' become "a@x","Ann".
@@ -154,16 +154,16 @@ Public Class frmFileSave
                                 st = st & uq & Eml.Subitem23 & uq & txtRazdel.Text
                                 st = st & uq & Eml.Subitem24 & uq & txtRazdel.Text
                                 st = st & uq & Eml.Subitem25 & uq & txtRazdel.Text
-                                ' Drops the last character of the line. With separator "," a line
+                                ' Drops the trailing separator of the line. With separator "," a line
                                 ' ending "...,z," becomes "...,z".
-                                st = Mid(st, 1, Len(st) - 1)
+                                st = Mid(st, 1, Len(st) - Len(txtRazdel.Text))
                         End Select
 
                         file.WriteLine(st)
-                        ' Percent is t*100/(row count-1), with t starting at 0 and the row count
-                        ' taken from frmMain.ListEmails. For 101 rows, t=50 gives 50*100/100 =
-                        ' 50%. DoEvents lets the label repaint during the loop.
-                        frmExcelWait.Label1.Text = LCL(36) & " " & Int(((t * 100) / (frmMain.ListEmails.Items.Count - 1))) & "%"
+                        ' Percent is (t+1)*100/(entry count), with t starting at 0 and the entry
+                        ' count taken from ListEmailsCacheV2. For 100 entries, t=49 gives
+                        ' 50*100/100 = 50%. DoEvents lets the label repaint during the loop.
+                        frmExcelWait.Label1.Text = LCL(36) & " " & Int((((t + 1) * 100) / ListEmailsCacheV2.Count)) & "%"
                         Application.DoEvents()
                         t = t + 1
                     Next
