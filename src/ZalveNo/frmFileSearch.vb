@@ -52,11 +52,13 @@ Public Class frmFileSearch
         ' which means only one of these two branches runs.
         If TypeSearch0.Checked = True Then
             If FileName.Text.ToString = "" Then Exit Sub
-            ' ChooseFile_Click leaves a comma after every path. One trailing comma is removed here
-            ' so the split gives no empty last entry: "C:\a.txt,C:\b.csv," becomes
-            ' "C:\a.txt,C:\b.csv", which splits into two paths.
-            If Microsoft.VisualBasic.Right(FileName.Text, 1) = "," Then FileName.Text = Mid(FileName.Text, 1, Len(FileName.Text) - 1)
-            FilesList = FileName.Text.Split(New Char() {","c})
+            ' ChooseFile_Click leaves a "|" after every path, since "|" cannot occur in a Windows
+            ' path. Text without any "|" is split at commas instead. One trailing separator is
+            ' removed here so the split gives no empty last entry: "C:\a.txt|C:\b.csv|" becomes
+            ' "C:\a.txt|C:\b.csv", which splits into two paths.
+            Dim Sep As Char = If(FileName.Text.Contains("|"), "|"c, ","c)
+            If Microsoft.VisualBasic.Right(FileName.Text, 1) = Sep Then FileName.Text = Mid(FileName.Text, 1, Len(FileName.Text) - 1)
+            FilesList = FileName.Text.Split(New Char() {Sep})
 
             StopButtonPressed = False
             ProcessedCounter = 0
@@ -125,7 +127,7 @@ Public Class frmFileSearch
 
     ''' <summary>
     ''' Choosing files switches to file mode first. Selected paths are appended to the existing
-    ''' text, each followed by a comma, so repeated browsing adds to the list instead of replacing
+    ''' text, each followed by a "|", so repeated browsing adds to the list instead of replacing
     ''' it.
     ''' </summary>
     Private Sub ChooseFile_Click(sender As Object, e As EventArgs) Handles ChooseFile.Click
@@ -137,7 +139,7 @@ Public Class frmFileSearch
         Browse1.ShowReadOnly = True
         If Browse1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             For Each File As String In Browse1.FileNames
-                FileName.Text = FileName.Text + File.ToString + ","
+                FileName.Text = FileName.Text + File.ToString + "|"
             Next
         End If
     End Sub
