@@ -256,11 +256,11 @@ Public Class frmMailBox
                 GmailToken = ""
                 imap = New Chilkat.Imap
 
-                ' Security index 0 sets neither flag, 1 sets Ssl only, and 2 sets both Ssl and
-                ' StartTls.
+                ' Security index 0 sets neither flag, 1 sets Ssl only, and 2 sets StartTls
+                ' only.
                 If cmbSecurity.SelectedIndex = 0 Then imap.Ssl = False : imap.StartTls = False
                 If cmbSecurity.SelectedIndex = 1 Then imap.Ssl = True : imap.StartTls = False
-                If cmbSecurity.SelectedIndex = 2 Then imap.Ssl = True : imap.StartTls = True
+                If cmbSecurity.SelectedIndex = 2 Then imap.Ssl = False : imap.StartTls = True
 
                 ' Implicit String to Integer conversion, so a non-numeric port throws
                 ' InvalidCastException.
@@ -286,6 +286,7 @@ Public Class frmMailBox
                 Dim mboxes As Chilkat.Mailboxes = imap.ListMailboxes(rootRef, mailboxPattern)
                 If (mboxes Is Nothing) Then
                     Console.WriteLine(imap.LastErrorText)
+                    imap.Disconnect()
                     Exit Sub
                 End If
 
@@ -307,10 +308,10 @@ Public Class frmMailBox
                 mailman.MailPort = txtPort.Text
                 mailman.PopUsername = txtLogin.Text
                 mailman.PopPassword = txtPassword.Text
-                ' Index 0 only clears PopSsl; index 2 also sets Pop3Stls and StartTLS.
+                ' Index 0 only clears PopSsl; index 2 also clears it and sets Pop3Stls and StartTLS.
                 If cmbSecurity.SelectedIndex = 0 Then mailman.PopSsl = False
                 If cmbSecurity.SelectedIndex = 1 Then mailman.PopSsl = True : mailman.StartTLS = False
-                If cmbSecurity.SelectedIndex = 2 Then mailman.PopSsl = True : mailman.Pop3Stls = True : mailman.StartTLS = True
+                If cmbSecurity.SelectedIndex = 2 Then mailman.PopSsl = False : mailman.Pop3Stls = True : mailman.StartTLS = True
 
                 ' The Boolean from VerifyPopConnection alone picks which message is shown.
                 If mailman.VerifyPopConnection() = True Then
@@ -412,9 +413,9 @@ Public Class frmMailBox
         End If
         If cmbSecurity.SelectedIndex = 0 Then m.Ssl = False : m.StartTls = False
         If cmbSecurity.SelectedIndex = 1 Then m.Ssl = True : m.StartTls = False
-        If cmbSecurity.SelectedIndex = 2 Then m.Ssl = True : m.StartTls = True
+        If cmbSecurity.SelectedIndex = 2 Then m.Ssl = False : m.StartTls = True
         m.Port = txtPort.Text
-        m.Connect(txtServer.Text)
+        success = m.Connect(txtServer.Text)
         If (Not success) Then
             Console.WriteLine(m.LastErrorText)
             Exit Sub
@@ -422,6 +423,7 @@ Public Class frmMailBox
         success = m.Login(txtLogin.Text, txtPassword.Text)
         If (Not success) Then
             Console.WriteLine(m.LastErrorText)
+            m.Disconnect()
             Exit Sub
         End If
         Dim rootRef As String = ""
@@ -429,6 +431,7 @@ Public Class frmMailBox
         Dim mboxes As Chilkat.Mailboxes = m.ListMailboxes(rootRef, mailboxPattern)
         If (mboxes Is Nothing) Then
             Console.WriteLine(m.LastErrorText)
+            m.Disconnect()
             Exit Sub
         End If
 
