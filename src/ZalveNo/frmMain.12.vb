@@ -81,7 +81,7 @@ Partial Public Class frmMain
                         Select Case FBParams.TypeSearchUser
                             Case 0
                                 AddListQueueSub("Facebook Search Places: """ & ffid & """", 0, TOQ_Types.TypeFBStart, GUID)
-                                mainURL = "https://graph.facebook.com/v2.2/search?type=place&q=" & ffid & "&limit=500&fields=name,email,phone,website,single_line_address&access_token=" & FBParams.FB_Token
+                                mainURL = "https://graph.facebook.com/v2.2/search?type=place&q=" & System.Uri.EscapeDataString(ffid) & "&limit=500&fields=name,email,phone,website,single_line_address&access_token=" & FBParams.FB_Token
 
                             Case 1
 
@@ -127,6 +127,7 @@ Partial Public Class frmMain
                             End If
                             If wc.GetWebException IsNot Nothing Then
                                 AddListQueueSub(wc.GetWebException.Message & " FB ID: " & ffid, 0, TOQ_Types.TypeFBStart, GetGUID)
+                                UpdateListQueuebyGUIDSub(GUID, 1, "OK", "", "", "", TotalRec, "")
                                 Continue For
                             Else
                                 Exit Do
@@ -250,7 +251,7 @@ Partial Public Class frmMain
 
                                         End If
 
-                                        Dim newRes As sSearchEmailsResult
+                                        Dim newRes As sSearchEmailsResult = Nothing
 
                                         If FBParams.OnlyWithEmail = False And FBParams.OnlyWithPhone = False Then
                                             newRes = Await AddListFacebook2Sub(FCC)
@@ -334,7 +335,11 @@ Partial Public Class frmMain
                             Dim respWebsites As String
                             Try
                                 If curRes2016.email = "" AndAlso curRes2016.website <> "" Then
-                                    Dim wcRespWebsite As Byte() = wc.DownloadData(curRes2016.website)
+                                    Dim websiteUrl As String = curRes2016.website
+                                    If Not websiteUrl.ToLower.StartsWith("http") Then
+                                        websiteUrl = "http://" & websiteUrl
+                                    End If
+                                    Dim wcRespWebsite As Byte() = wc.DownloadData(websiteUrl)
 
                                     respWebsites = System.Text.Encoding.UTF8.GetString(wcRespWebsite)
 
@@ -427,12 +432,13 @@ Partial Public Class frmMain
                         End Try
                     End If
 
-                    Dim KeywordTotalUsersFounded As Integer
+                    Dim KeywordTotalUsersFounded As Integer = 0
 
                     Try
                         KeywordTotalUsersFounded = Await ParseFBResult(curRes2016, FBParams.TypeSearch)
 
-                    Catch
+                    Catch ex As Exception
+                        AddListQueueSub(ex.Message & " FB ID: " & ffid, 0, TOQ_Types.TypeFBStart, GetGUID)
 
                     End Try
 
