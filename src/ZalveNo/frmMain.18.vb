@@ -240,36 +240,38 @@ endsub:
     Private Async Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
         ' GET LOAD DIALOG
 
-        Dim ofd As New OpenFileDialog
+        Using ofd As New OpenFileDialog
 
-        Dim sDir As String = ""
+            Dim sDir As String = ""
 
-        ' Project files are offered from a ZalveNo folder under the user's Documents folder.
-        sDir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\ZalveNo\"
+            ' Project files are offered from a ZalveNo folder under the user's Documents folder.
+            sDir = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\ZalveNo\"
 
-        ofd.Filter = "ZalveNo Project Files|*.zalveno"
+            ofd.Filter = "ZalveNo Project Files|*.zalveno"
 
-        ofd.Title = "Choose a project file"
+            ofd.Title = "Choose a project file"
 
-        ' MkDir throws when the folder already exists. Every exception is ignored here, so an
-        ' existing folder, or one that can't be created, still lets the dialog open.
-        Try
-            MkDir(sDir)
-        Catch ex As Exception
+            ' MkDir throws when the folder already exists. Every exception is ignored here, so an
+            ' existing folder, or one that can't be created, still lets the dialog open.
+            Try
+                MkDir(sDir)
+            Catch ex As Exception
 
-        End Try
+            End Try
 
-        ofd.InitialDirectory = sDir
+            ofd.InitialDirectory = sDir
 
-        ' If the user cancels the dialog, nothing is loaded. Otherwise the chosen path is passed
-        ' to DoLoadProject and awaited.
-        If ofd.ShowDialog = DialogResult.OK Then
-            ' LOAD DATA
+            ' If the user cancels the dialog, nothing is loaded. Otherwise the chosen path is passed
+            ' to DoLoadProject and awaited.
+            If ofd.ShowDialog = DialogResult.OK Then
+                ' LOAD DATA
 
 
-            Await DoLoadProject(ofd.FileName)
+                Await DoLoadProject(ofd.FileName)
 
-        End If
+            End If
+
+        End Using
 
 
     End Sub
