@@ -54,6 +54,8 @@ Partial Public Class frmMain
                     Dim sDW = RetryDownload(yelpthread1.TempTOQ.URL, yelpthread1.TempTOQ.Guid, False, "https://mobile.twitter.com/", UserAgent)
                     sHTML = sDW.sText
                     yelpthread1.TempTOQ.URL = sDW.sNewURL
+                Else
+                    Throw
                 End If
             End Try
 
@@ -162,7 +164,7 @@ Partial Public Class frmMain
             ' links queued from this page, in brackets.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString(), 1, "OK", "", FormatFileSize(Len(sHTML)), sResults, Total, cTg & " (" & cRm & ")")
 
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
 
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Ret, Len(sHTML), False)
 
@@ -177,7 +179,7 @@ Partial Public Class frmMain
             ' the message. Counting, the DomainsCheck call and worker removal still run so the
             ' page is closed out.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString(), 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Nothing, 0, False)
             ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
         End Try
@@ -221,6 +223,8 @@ Partial Public Class frmMain
                     Dim sDW = RetryDownload(yelpthread1.TempTOQ.URL, yelpthread1.TempTOQ.Guid, True, "", "")
                     sHTML = sDW.sText
                     yelpthread1.TempTOQ.URL = sDW.sNewURL
+                Else
+                    Throw
                 End If
             End Try
 
@@ -373,7 +377,7 @@ Partial Public Class frmMain
 
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString(), 1, "OK", "", FormatFileSize(Len(sHTML)), sResults, Total, cTg & " (" & cRm & ")")
 
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
 
             ' DomainsCheck receives the cleaned URL, search results and page length for this
             ' domain. The error path passes Nothing and zero instead.
@@ -385,7 +389,7 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString(), 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Nothing, 0, False)
             ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
         End Try
