@@ -341,6 +341,7 @@ Namespace ZalveNo
                 tcp.Connect(strServer, 43)
             Catch ex As Exception
                 result = ex.Message
+                tcp.Close()
                 Return result
             End Try
 
@@ -352,10 +353,9 @@ Namespace ZalveNo
                 Dim response As New StringBuilder
                 Dim line As String = ""
                 line = reader.ReadLine()
-                ' In VB, Nothing compares equal to "", so reading stops at the first blank line or
-                ' at the end of the stream, whichever comes first. Any reply after a blank line is
-                ' not included.
-                While line <> ""
+                ' Reading stops only at the end of the stream, when ReadLine returns Nothing, so
+                ' blank lines in the reply are kept.
+                While line IsNot Nothing
                     response.Append(line & "<br>")
                     line = reader.ReadLine()
                 End While
@@ -363,6 +363,7 @@ Namespace ZalveNo
                 result = response.ToString()
             Catch ex As Exception
                 result = ex.ToString()
+                tcp.Close()
                 Return result
             End Try
             Return result
