@@ -21,10 +21,10 @@ Public Class frmSearchByList
 
             frmMain.TimerTOQ.Enabled = True
 
-            ' Lines are split on CR LF, and each element is one directive or one address; empty
+            ' Lines are split on CR LF, LF or CR, and each element is one directive or one address; empty
             ' lines fall through to the address branch, where they are dropped after trimming.
             Dim a() As String
-            a = Split(txtListURL.Text, vbNewLine)
+            a = Split(Replace(Replace(txtListURL.Text, vbCrLf, vbLf), vbCr, vbLf), vbLf)
 
             SeenURLs.Clear()
             URLAttempts.Clear()
