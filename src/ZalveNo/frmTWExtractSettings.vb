@@ -55,7 +55,7 @@ Public Class frmTWExtractSettings
     Private Sub chkFollowExternal_CheckedChanged(sender As Object, e As EventArgs) Handles chkFollowExternal.CheckedChanged
         If chkFollowExternal.Checked Then
             cmbDepth.Enabled = True
-            txtDepth.Enabled = True
+            txtDepth.Enabled = (cmbDepth.SelectedIndex <> 0)
             txtMaximumURLs.Enabled = True
             RadioButton1.Enabled = True
             RadioButton2.Enabled = True
