@@ -45,13 +45,12 @@ Public Class frmTWSearch
 
     Private Sub OK_Click(sender As Object, e As EventArgs) Handles OK.Click
         Dim Country As String, i As Long, j As Long, tempCountry() As String
-        EESettings.TWLastCity = New List(Of String)
-        EESettings.TWLastRole = New List(Of String)
-
         ' With no job title nothing is started and the dialog stays open.
         If cmbRole.Text = "" Then
             Exit Sub
         End If
+        EESettings.TWLastCity = New List(Of String)
+        EESettings.TWLastRole = New List(Of String)
 
         Dim TotalPages As Long
 
