@@ -114,10 +114,11 @@ Public Class frmVerify
     ''' </summary>
     Private Function GetHostAddress() As String
         Try
-            Dim client = New WebClient()
-            Dim externalIp = client.DownloadString("http://ipinfo.io/hostname")
+            Using client = New WebClient()
+                Dim externalIp = client.DownloadString("http://ipinfo.io/hostname")
 
-            Return externalIp
+                Return externalIp
+            End Using
         Catch
         End Try
     End Function
