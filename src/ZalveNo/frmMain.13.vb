@@ -288,9 +288,8 @@ Partial Public Class frmMain
                     mailman1 = New MailMan
                     mailman1.UnlockComponent("YOUR_CHILKAT_UNLOCK_CODE")
 
-                    ' cmbSecurity maps as follows: 0 means no TLS, 1 means PopSsl only, and 2 sets
-                    ' both PopSsl and StartTLS. Any other value leaves the MailMan defaults
-                    ' unchanged.
+                    ' cmbSecurity maps as follows: 0 means no TLS, 1 means PopSsl only, and 2 means
+                    ' StartTLS only. Any other value leaves the MailMan defaults unchanged.
                     Select Case MailBoxSearchData.cmbSecurity
                         Case 0
                             mailman1.PopSsl = False
@@ -299,7 +298,7 @@ Partial Public Class frmMain
                             mailman1.PopSsl = True
                             mailman1.StartTLS = False
                         Case 2
-                            mailman1.PopSsl = True
+                            mailman1.PopSsl = False
                             mailman1.StartTLS = True
                     End Select
 
@@ -419,16 +418,17 @@ Partial Public Class frmMain
                             imap1.Ssl = True
                             imap1.StartTls = False
                         Case 2
-                            imap1.Ssl = True
+                            imap1.Ssl = False
                             imap1.StartTls = True
                     End Select
                     imap1.Port = Val(MailBoxSearchData.txtPort)
                     imap1.Connect(MailBoxSearchData.txtServer)
                     ' Next we will assume the connection was successful.
                     If imap1.Login(MailBoxSearchData.txtLogin, MailBoxSearchData.txtPassword) <> True Then
-                        ' The server's error text is shown. Exit Try then jumps past the Catch
-                        ' block to the closing steps, so Disconnect is not called on this path.
+                        ' The server's error text is shown, the connection is closed, and Exit Try
+                        ' jumps past the Catch block to the closing steps.
                         MailBoxMessage(imap1.LastErrorText, MsgBoxStyle.Critical)
+                        imap1.Disconnect()
                         Exit Try
                     End If
                     ' The chosen folder is read, the inbox when none was chosen.
@@ -446,9 +446,8 @@ Partial Public Class frmMain
 
                     End If
 
-                    ' A failed search skips the loop and goes straight to the closing steps,
-                    ' without calling Disconnect.
-                    If mailboxResults Is Nothing Then Exit Try
+                    ' A failed search closes the connection and goes straight to the closing steps.
+                    If mailboxResults Is Nothing Then imap1.Disconnect() : Exit Try
 
                     ' With zero matches the loop body never runs, and the display reads 0 to do.
                     TotalRows = mailboxResults.Count
