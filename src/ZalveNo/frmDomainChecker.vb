@@ -45,9 +45,8 @@ Public Class frmDomainChecker
 
             ClearALL(True)
 
-            ' Text is split on vbCrLf only, so lines separated by a bare vbLf stay together in one
-            ' element.
-            Dim Lines() As String = Split(TextBox1.Text, vbCrLf)
+            ' Text is split on CR LF, LF or CR, so each line is one element.
+            Dim Lines() As String = Split(Replace(Replace(TextBox1.Text, vbCrLf, vbLf), vbCr, vbLf), vbLf)
 
             Dim NewRules As _GlobalRules
 

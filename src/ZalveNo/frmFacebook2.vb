@@ -208,7 +208,7 @@ Public Class frmFacebook2
         t = Trim(t)
         If t = "" Then Exit Sub
 
-        Dim SplitArray() As String = Split(t, vbCrLf)
+        Dim SplitArray() As String = Split(Replace(Replace(t, vbCrLf, vbLf), vbCr, vbLf), vbLf)
 
         If SplitArray IsNot Nothing Then
 
