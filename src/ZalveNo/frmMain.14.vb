@@ -117,11 +117,12 @@ Partial Public Class frmMain
                     GoTo SkipSearchEmails
                 End If
             Catch
+                If EESettings.ConnectionSettings.RetryNum <= 0 Then Throw
             End Try
 
-            ' This block runs only when the first download threw, because both results of a
-            ' successful download jump past it. The retry follows the same same-domain rule for
-            ' redirects.
+            ' This block runs only when the first download threw and retries are set, because both
+            ' results of a successful download jump past it. The retry follows the same
+            ' same-domain rule for redirects.
             If EESettings.ConnectionSettings.RetryNum > 0 Then
                 Dim DownloadURLData = RetryDownload(yelpthread1.TempTOQ.URL, yelpthread1.TempTOQ.Guid, False, "", "")
                 sHTMLCode = DownloadURLData.sText

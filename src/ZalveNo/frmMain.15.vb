@@ -53,6 +53,8 @@ Partial Public Class frmMain
                     Dim st = RetryDownload(yelpthread1.TempTOQ.URL, yelpthread1.TempTOQ.Guid, False, "", "")
                     sHTML = st.sText
                     yelpthread1.TempTOQ.URL = st.sNewURL
+                Else
+                    Throw
                 End If
             End Try
 

@@ -39,8 +39,8 @@ Partial Public Class frmMain
                 Dim sDownloadResult As _DownloadURL
 
                 ' On success the code jumps past the retry block. If the download throws, the
-                ' empty Catch lets control fall into the retry block below. With RetryNum at 0,
-                ' processing goes on with CurrentHTML still Nothing.
+                ' Catch lets control fall into the retry block below. With RetryNum at 0, the
+                ' error goes on to the outer Catch, which marks the row as an error.
                 sDownloadResult = DownloadURL(yelpthread1.TempTOQ.URL, False, "", "", False)
                 CurrentHTML = sDownloadResult.sText
                 ' The URL is replaced by the redirect target only when both are on the same
@@ -54,7 +54,7 @@ Partial Public Class frmMain
                 GoTo FirstLevelReady
 
             Catch ex As Exception
-
+                If EESettings.ConnectionSettings.RetryNum <= 0 Then Throw
 
             End Try
 
