@@ -280,7 +280,7 @@ SkipSearchEmails:
             ' "12 (5)".
             Dim Complete As String = LCL(295) & " " & Math.Round(CDbl(tsMilliSeconds.TotalMilliseconds.ToString), 1) & " ms, " & LCL(296) & " " & Int(ts.TotalMilliseconds.ToString) & " ms"
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 1, "OK", "", FormatFileSize(Len(sHTMLCode)), Complete, ResultNum, LinksFound & " (" & LinksAdded & ")")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             DomainsCheck(1, yelpthread1.TempTOQ.URL, OP, Len(sHTMLCode), False)
             sHTMLCode = Nothing
 
@@ -311,7 +311,7 @@ SkipSearchEmails:
             ' page still counts as processed, and the worker releases its slot the same way as on
             ' success.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Nothing, 0, False)
             ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
         End Try

@@ -206,7 +206,7 @@ CheckGood0:
             ' Status 1 shows the HTML size, the download and processing times, the number of
             ' contacts found, and the links seen versus queued.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 1, "OK", "", FormatFileSize(Len(sHTML)), LCL(295) & " " & Math.Round(CDbl(ts.TotalMilliseconds.ToString), 1) & " ms, " & LCL(296) & " " & Int(tsb.TotalMilliseconds.ToString) & " ms", lng, TotalSSC & " (" & TotalSB & ")")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
 
             ' Mode 1 reports the finished page together with its scan result and HTML length.
             If yelpthread1.TempTOQ.GlobalRules.DisableSkipping = False Then
@@ -225,7 +225,7 @@ CheckGood0:
             ' and reported, with skipping always on, and its thread entry is removed.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 2, ex2.Message, "", "", "", "", "")
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Nothing, 0, True)
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
         End Try
     End Sub
@@ -317,13 +317,13 @@ CheckGood0:
             ' Status 1 reports the file size, the processing time and the total of e-mails, phones
             ' and Skype IDs found.
             UpdateListQueuebyGUIDSub(TempTOQ.Guid.ToString, 1, "OK", "", FormatFileSize(lngBytes), LCL(296) & " " & Int(tsb.TotalMilliseconds.ToString) & " ms", lngEmailsTotal, lng)
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             ' FileNowProcessing is cleared on both the success path and the error path.
             FileNowProcessing = False
 
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(TempTOQ.Guid.ToString, 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             FileNowProcessing = False
 
         End Try

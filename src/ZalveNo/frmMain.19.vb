@@ -293,7 +293,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(TempTOQ.Guid, 2, ex.Message, "", "", "", "", "")
         End Try
-        ProcessedCounter += 1
+        Interlocked.Increment(ProcessedCounter)
         ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
     End Sub
 
@@ -301,7 +301,7 @@ Partial Public Class frmMain
 
     Private Sub EndUnavailableJob(ByVal yelpthread1 As YelpThread)
         UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid, 2, "Not available in this version", "", "", "", "", "")
-        ProcessedCounter += 1
+        Interlocked.Increment(ProcessedCounter)
         ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
     End Sub
 

@@ -116,7 +116,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(TempTOQ.Guid, 2, ex.Message, "", "", "", "", "")
         End Try
-        ProcessedCounter += 1
+        Threading.Interlocked.Increment(ProcessedCounter)
         ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
     End Sub
 

@@ -846,7 +846,7 @@ Partial Public Class frmMain
             ' Status 1 with "OK" marks success. The size is taken from the final page text, so
             ' after a captcha it is the size of the returned page.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 1, "OK", "", FormatFileSize(Len(DownloadResult.sText)), sTime, NewFound, TotalURL & " (" & Emails & ")")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             ' The second DomainsCheck call uses mode 1 with the real scan result and the page
             ' length, after the row has been updated.
             DomainsCheck(1, yelpthread1.TempTOQ.URL, SearchEmailsResult, Len(DownloadResult.sText), False)
@@ -858,7 +858,7 @@ Partial Public Class frmMain
             ThreadsSERemoveByThreadID(yelpthread1.ThreadGUID)
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             ' Even a failed item is counted as processed and recorded through DomainsCheck with an
             ' empty result and size 0, so every item reaches mode 1 exactly once.
             DomainsCheck(1, yelpthread1.TempTOQ.URL, New sSearchEmailsResult, 0, False)

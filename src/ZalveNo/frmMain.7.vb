@@ -281,7 +281,7 @@ FirstLevelZero:
             ' and one next page was queued.
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 1, "OK", "", FormatFileSize(Len(CurrentHTML)), DebugString, CStr(FoundEmailsCombined), CStr(UrlsNum) + " (" + CStr(FoundEmails) + ")")
 
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
 
             DomainsCheck(1, yelpthread1.TempTOQ.URL, ExctractResult, Len(CurrentHTML), False)
 
@@ -296,7 +296,7 @@ FirstLevelZero:
 
         Catch ex As Exception
             UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid.ToString, 2, ex.Message, "", "", "", "", "")
-            ProcessedCounter += 1
+            Interlocked.Increment(ProcessedCounter)
             DomainsCheck(1, yelpthread1.TempTOQ.URL, Nothing, 0, False)
             ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
 
