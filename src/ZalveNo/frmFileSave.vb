@@ -320,12 +320,13 @@ Public Class frmFileSave
     ''' CSV filter is listed first, so it is the default type.
     ''' </summary>
     Private Sub ChooseFile_Click(sender As Object, e As EventArgs) Handles ChooseFile.Click
-        Dim Dlg As New SaveFileDialog
-        Dlg.Filter = "CSV files|*.csv|TXT files|*.txt|All files|*.*"
-        Dlg.Title = LCL(38)
-        If Dlg.ShowDialog = DialogResult.OK Then
-            FileName.Text = Dlg.FileName.ToString
-        End If
+        Using Dlg As New SaveFileDialog
+            Dlg.Filter = "CSV files|*.csv|TXT files|*.txt|All files|*.*"
+            Dlg.Title = LCL(38)
+            If Dlg.ShowDialog = DialogResult.OK Then
+                FileName.Text = Dlg.FileName.ToString
+            End If
+        End Using
 
     End Sub
 

@@ -132,16 +132,17 @@ Public Class frmFileSearch
     ''' </summary>
     Private Sub ChooseFile_Click(sender As Object, e As EventArgs) Handles ChooseFile.Click
         TypeSearch0.Checked = True
-        Dim Browse1 As New OpenFileDialog
-        Browse1.Filter = "TXT, CSV, HTML files|*.txt;*.csv;*.htm;*.html;*.xhtml|All files|*.*"
-        Browse1.Title = LCL(49)
-        Browse1.Multiselect = True
-        Browse1.ShowReadOnly = True
-        If Browse1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            For Each File As String In Browse1.FileNames
-                FileName.Text = FileName.Text + File.ToString + "|"
-            Next
-        End If
+        Using Browse1 As New OpenFileDialog
+            Browse1.Filter = "TXT, CSV, HTML files|*.txt;*.csv;*.htm;*.html;*.xhtml|All files|*.*"
+            Browse1.Title = LCL(49)
+            Browse1.Multiselect = True
+            Browse1.ShowReadOnly = True
+            If Browse1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                For Each File As String In Browse1.FileNames
+                    FileName.Text = FileName.Text + File.ToString + "|"
+                Next
+            End If
+        End Using
     End Sub
 
     ''' <summary>
@@ -149,12 +150,13 @@ Public Class frmFileSearch
     ''' leaves the text as it was.
     ''' </summary>
     Private Sub ChooseFolder_Click(sender As Object, e As EventArgs) Handles ChooseFolder.Click
-        Dim Browse1 As New FolderBrowserDialog
-        TypeSearch1.Checked = True
-        Browse1.ShowNewFolderButton = True
-        If Browse1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            FolderName.Text = Browse1.SelectedPath
-        End If
+        Using Browse1 As New FolderBrowserDialog
+            TypeSearch1.Checked = True
+            Browse1.ShowNewFolderButton = True
+            If Browse1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                FolderName.Text = Browse1.SelectedPath
+            End If
+        End Using
     End Sub
 
     Private Sub Cancel_Click(sender As Object, e As EventArgs) Handles Cancel.Click

@@ -143,33 +143,34 @@ Partial Public Class frmMain
 
     Private Sub MainMenuImport_Click(sender As Object, e As EventArgs) Handles MainMenuImport.Click
         Try
-            Dim [OF] As New OpenFileDialog
-            [OF].Filter = "TXT, CSV, HTML files|*.txt;*.csv;*.htm;*.html;*.xhtml|All files|*.*"
-            [OF].Title = LCL(49)
-            [OF].Multiselect = True
-            [OF].ShowReadOnly = True
+            Using [OF] As New OpenFileDialog
+                [OF].Filter = "TXT, CSV, HTML files|*.txt;*.csv;*.htm;*.html;*.xhtml|All files|*.*"
+                [OF].Title = LCL(49)
+                [OF].Multiselect = True
+                [OF].ShowReadOnly = True
 
-            If [OF].ShowDialog = Windows.Forms.DialogResult.OK Then
-                SeenURLs.Clear()
-                Domains.Clear()
-                ListDomains.Items.Clear()
-                FirstEmailFound = False
-                CancelFolderSearch = False
-                Dim GlobalRulesFile As New _GlobalRules
-                GlobalRulesFile.MaxDepth = -1
-                GlobalRulesFile.MaxLinks = -1
-                If [OF].FileName = "" Then Exit Sub
-                StopButtonPressed = False
-                ProcessedCounter = 0
-                GlobalTotalSkipped = 0
-                FormMinuteReport = New MinuteReports
-                SER = New sSearchEmailsResult
-                ProcessingTime.StartTime = Now
-                ProcessingTime.StopTime = Nothing
-                ClearALL(True)
-                AddFileSearchTOQ([OF].FileNames, GlobalRulesFile)
-                TimerTOQ.Enabled = True
-            End If
+                If [OF].ShowDialog = Windows.Forms.DialogResult.OK Then
+                    SeenURLs.Clear()
+                    Domains.Clear()
+                    ListDomains.Items.Clear()
+                    FirstEmailFound = False
+                    CancelFolderSearch = False
+                    Dim GlobalRulesFile As New _GlobalRules
+                    GlobalRulesFile.MaxDepth = -1
+                    GlobalRulesFile.MaxLinks = -1
+                    If [OF].FileName = "" Then Exit Sub
+                    StopButtonPressed = False
+                    ProcessedCounter = 0
+                    GlobalTotalSkipped = 0
+                    FormMinuteReport = New MinuteReports
+                    SER = New sSearchEmailsResult
+                    ProcessingTime.StartTime = Now
+                    ProcessingTime.StopTime = Nothing
+                    ClearALL(True)
+                    AddFileSearchTOQ([OF].FileNames, GlobalRulesFile)
+                    TimerTOQ.Enabled = True
+                End If
+            End Using
 
         Catch
 

@@ -274,19 +274,20 @@ Public Class frmSearchByList
     ''' </summary>
     Private Sub btnFile_Click(sender As Object, e As EventArgs) Handles btnFile.Click
         Try
-            Dim openFile As New OpenFileDialog
-            openFile.Filter = LCL(109) & "|*.*"
-            openFile.Title = LCL(110)
-            openFile.Multiselect = True
-            openFile.ShowReadOnly = True
-            If openFile.ShowDialog = Windows.Forms.DialogResult.OK Then
-                For Each f As String In openFile.FileNames
-                    Dim sr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(f.ToString)
+            Using openFile As New OpenFileDialog
+                openFile.Filter = LCL(109) & "|*.*"
+                openFile.Title = LCL(110)
+                openFile.Multiselect = True
+                openFile.ShowReadOnly = True
+                If openFile.ShowDialog = Windows.Forms.DialogResult.OK Then
+                    For Each f As String In openFile.FileNames
+                        Dim sr As IO.StreamReader = My.Computer.FileSystem.OpenTextFileReader(f.ToString)
 
-                    txtListURL.Text = txtListURL.Text & sr.ReadToEnd
-                    sr.Close()
-                Next
-            End If
+                        txtListURL.Text = txtListURL.Text & sr.ReadToEnd
+                        sr.Close()
+                    Next
+                End If
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
