@@ -56,9 +56,9 @@ Partial Public Class frmMain
             ' With an empty city, the location is only the configured country. Otherwise it is
             ' "city, country": city Boston with country US gives find_loc=Boston, US.
             If sCity = "" Then
-                sURL = "http://" & EESettings.Yelp(YI).Domain & "/search?find_desc=" & sKeyword & "&find_loc=" & EESettings.Yelp(YI).Country
+                sURL = "http://" & EESettings.Yelp(YI).Domain & "/search?find_desc=" & System.Uri.EscapeDataString(sKeyword) & "&find_loc=" & EESettings.Yelp(YI).Country
             Else
-                sURL = "http://" & EESettings.Yelp(YI).Domain & "/search?find_desc=" & sKeyword & "&find_loc=" & sCity & ", " & EESettings.Yelp(YI).Country
+                sURL = "http://" & EESettings.Yelp(YI).Domain & "/search?find_desc=" & System.Uri.EscapeDataString(sKeyword) & "&find_loc=" & sCity & ", " & EESettings.Yelp(YI).Country
             End If
             ' Counters, result totals and the minute report are reset here. The seen-URL, attempt
             ' and domain collections are left as they are.
