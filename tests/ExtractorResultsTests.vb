@@ -210,6 +210,9 @@ Public Class ExtractorResultsTests
                    FillResults(main, Row("a@shop.com", "Ann", "http://shop.com/"), Row("b@other.org", "", "http://other.org/"))
                    Dim dlg As New frmFileSave
                    dlg.Show()
+                   ' A path that can't be written is reported and the dialog stays open.
+                   dlg.FileName.Text = Path.Combine(Temp, "missing", "out.csv")
+                   Invoke(dlg, "OK_Click", dlg, EventArgs.Empty)
                    dlg.FileName.Text = file
                    dlg.cmbTypeLine.SelectedIndex = 0
                    dlg.cmbLineFormat.SelectedIndex = 3
@@ -218,8 +221,9 @@ Public Class ExtractorResultsTests
                    Invoke(dlg, "OK_Click", dlg, EventArgs.Empty)
                End Sub, UI.Boxes(boxes))
         Assert.Equal({"""a@shop.com"";""Ann"";""http://shop.com/"";""Title""", """b@other.org"";"""";""http://other.org/"";""Title"""}, IO.File.ReadAllLines(file))
-        Assert.Single(boxes)
-        Assert.EndsWith(file, boxes(0))
+        Assert.Equal(2, boxes.Count)
+        Assert.Contains("missing", boxes(0))
+        Assert.EndsWith(file, boxes(1))
     End Sub
 
     <Fact>

@@ -55,9 +55,12 @@ Public Class ExtractorSearchTests
         End SyncLock
     End Function
 
-    ''' <summary>The site: home links to a (twice), b and another host; a links to c and back home.</summary>
+    ''' <summary>
+    ''' The site: home links to a (twice), b, an image, another host and a page there that names
+    ''' this site; a links to c and back home.
+    ''' </summary>
     Private Sub ServeSite()
-        Web.Pages("/") = Page("Welcome. Write to info@garden-shop.com.", "/a.html", "a.html", "/b.html", "http://localhost:" & Web.Port & "/other.html")
+        Web.Pages("/") = Page("Welcome. Write to info@garden-shop.com.", "/a.html", "a.html", "/b.html", "/logo.webp", "http://localhost:" & Web.Port & "/other.html", "http://localhost:" & Web.Port & "/check?uri=" & Web.Base)
         Web.Pages("/a.html") = Page("Sales: sales@garden-shop.com, call +1 (212) 555-0147.", "/c.html", "/")
         Web.Pages("/b.html") = Page("Support: support@garden-shop.com or info@garden-shop.com.")
         Web.Pages("/c.html") = Page("Deep page: deep@garden-shop.com.")
@@ -96,7 +99,7 @@ Public Class ExtractorSearchTests
                                                                       End Sub)
                    Dim found = Results(main)
                    Assert.Equal({"deep@garden-shop.com", "info@garden-shop.com", "sales@garden-shop.com", "support@garden-shop.com"}, found.Where(Function(s) s.Contains("@")))
-                   ' Every page of the site once: a page linked twice is read once; the other host is never asked.
+                   ' Every page of the site once: a page linked twice is read once; the image and the other host are never asked.
                    Assert.Equal({"/", "/a.html", "/b.html", "/c.html"}, Web.Requests.OrderBy(Function(s) s))
                    ' The queue shows each page read.
                    Assert.Equal(4, ListQueueCacheV2.Where(Function(r) r.Subitem1.StartsWith(Web.Base)).Count() + QueueBuffer2.Where(Function(q) q.Subitem1.StartsWith(Web.Base)).Count())
@@ -209,7 +212,8 @@ Public Class ExtractorSearchTests
                    Dim main = ShownMain()
                    OpenDialog(Of frmSearchByList)(main.SearchbyList, Sub(d)
                                                                         ' Two addresses and a Google directive.
-                                                                        d.txtListURL.Text = Web.Base & "one.html" & vbCrLf & "{google keyword=""garden tools""}" & vbCrLf & Web.Base & "two.html" & vbCrLf
+                                                                        ' The first line ends in LF alone, as in a list from a Unix file.
+                                                                        d.txtListURL.Text = Web.Base & "one.html" & vbLf & "{google keyword=""garden tools""}" & vbCrLf & Web.Base & "two.html" & vbCrLf
                                                                         ' Generate links adds page3.html from a pattern.
                                                                         Dim g = New frmGenerateLinks
                                                                         g.Show()

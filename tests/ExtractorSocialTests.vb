@@ -72,7 +72,7 @@ Public Class ExtractorSocialTests
         Dim queries As New List(Of String)
         Dim listener = WhoisListener(queries,
             "% whois stand-in" & vbCrLf & "refer:        127.0.0.1" & vbCrLf & "domain:       COM" & vbCrLf & vbCrLf,
-            "Domain Name: GARDENSHOP.COM" & vbCrLf & "Registrant Name: Ann Gardener" & vbCrLf &
+            "Domain Name: GARDENSHOP.COM" & vbCrLf & vbCrLf & "Registrant Name: Ann Gardener" & vbCrLf &
             "Registrant Street: 1 Elm Road" & vbCrLf & "Registrant City: Springfield" & vbCrLf &
             "Registrant Country: US" & vbCrLf & "Registrant Email: owner@gardenshop.com" & vbCrLf &
             "Admin-Contact: admin@gardenshop.com" & vbCrLf & "Last update of whois database: 2026-12-01T00:00:00Z" & vbCrLf & vbCrLf)
