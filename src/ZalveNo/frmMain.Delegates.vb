@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
     Private Delegate Sub DoUpdateThreadsDelegate()
 
-    ' EnableDisableDelegate stands in frmMain.8.vb.
+    ' EnableDisableDelegate stands in frmMain.ResultsMenu.vb.
 
     Private Delegate Sub EnableTimerUpdateDelegate()
 

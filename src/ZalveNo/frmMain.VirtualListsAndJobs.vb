@@ -297,7 +297,7 @@ Partial Public Class frmMain
         ThreadsRemoveByThreadID(yelpthread1.ThreadGUID)
     End Sub
 
-    ' The verifier and sender workers (VerifyEmailSub, SendEmailSub) are in frmMain.23.vb.
+    ' The verifier and sender workers (VerifyEmailSub, SendEmailSub) are in frmMain.VerifyAndSend.vb.
 
     Private Sub EndUnavailableJob(ByVal yelpthread1 As YelpThread)
         UpdateListQueuebyGUIDSub(yelpthread1.TempTOQ.Guid, 2, "Not available in this version", "", "", "", "", "")

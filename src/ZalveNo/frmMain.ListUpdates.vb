@@ -387,7 +387,7 @@ Partial Public Class frmMain
     End Function
 
 
-    ' Repeated member: frmMain.17.vb holds the DoUpdateDomains in use; this copy is kept as a comment.
+    ' Repeated member: frmMain.Domains.vb holds the DoUpdateDomains in use; this copy is kept as a comment.
 '    ''' <summary>
 '    ''' Drains Module1.addlinetoqueue2 the same way DoQueueUpdate drains its buffer, but without the
 '    ''' map-link rewrite or the domain column, and hands each batch to DoUpdateDomains2. It starts

@@ -611,7 +611,7 @@ Partial Public Class frmMain
 		VisitZalveNo(_URLType.PurchasePage)
 	End Sub
 
-	' Button1_Click_1 stands in frmMain.9.vb (with its Handles clause).
+	' Button1_Click_1 stands in frmMain.ChartsDomainsAndThreads.vb (with its Handles clause).
 
 
 	''' <summary>
