@@ -505,7 +505,7 @@ Public Class ExtractorMailTests
         End Sub
     End Class
 
-    '--- E6 mailbox search
+    '--- mailbox search
 
     Private Const Msg1 As String = "From: Alice Smith <alice@shop.test>" & vbLf & "To: Bob Jones <bob@corp.test>, carol@corp.test" & vbLf &
         "Subject: Order 17" & vbLf & "Message-ID: <1@shop.test>" & vbLf & vbLf &
@@ -535,7 +535,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E6_MailboxSearch_Pop3_AddsSendersRecipientsAndBodyAddresses()
+    Public Sub MailboxSearch_Pop3_AddsSendersRecipientsAndBodyAddresses()
         Dim pop = Start(New Pop3Server("box@mine.test", "secret", Msg1, Msg2))
         Dim texts As New List(Of String)
         UI.Run(Sub()
@@ -556,7 +556,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E6_MailboxSearch_Imap_CheckListsTheFolders_SearchReadsOnlyTheChosenOne()
+    Public Sub MailboxSearch_Imap_CheckListsTheFolders_SearchReadsOnlyTheChosenOne()
         Dim imap = Start(New ImapServer("box@mine.test", "secret"))
         imap.Add("INBOX", Msg1)
         imap.Add("Archive", Msg2)
@@ -584,7 +584,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E6_CheckConnection_RefusedLogins_AndAFailedGmailCheckOpensTheGmailHelp()
+    Public Sub CheckConnection_RefusedLogins_AndAFailedGmailCheckOpensTheGmailHelp()
         Dim pop = Start(New Pop3Server("box@mine.test", "secret", Msg1))
         Dim imap = Start(New ImapServer("box@mine.test", "secret"))
         imap.Add("INBOX", Msg1)
@@ -606,7 +606,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E6_MailboxSearch_RefusedImapLogin_SaysWhyAndEnds()
+    Public Sub MailboxSearch_RefusedImapLogin_SaysWhyAndEnds()
         Dim imap = Start(New ImapServer("box@mine.test", "secret"))
         imap.Add("INBOX", Msg1)
         Dim texts As New List(Of String)
@@ -622,7 +622,7 @@ Public Class ExtractorMailTests
         Assert.False(imap.Saw("SELECT"))
     End Sub
 
-    '--- E17 verify
+    '--- verify
 
     ''' <summary>A DNS responder knowing shop.test (MX mx.shop.test = 127.0.0.1) and an SMTP responder accepting good@shop.test.</summary>
     Private Function StartMailDomain(ByRef smtp As SmtpServer) As DnsServer
@@ -643,7 +643,7 @@ Public Class ExtractorMailTests
     End Function
 
     <Fact>
-    Public Sub E17_Verifier_MarksEachRow_ValidOrInvalid_WithItsLog_ThenTheMenuRemovesAndResets()
+    Public Sub Verifier_MarksEachRow_ValidOrInvalid_WithItsLog_ThenTheMenuRemovesAndResets()
         Dim smtp As SmtpServer = Nothing
         Dim dns = StartMailDomain(smtp)
         Dim texts As New List(Of String)
@@ -701,7 +701,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E17_Verifier_FreeLicenceVerifiesAtMost100_AndNeedsAHostName()
+    Public Sub Verifier_FreeLicenceVerifiesAtMost100_AndNeedsAHostName()
         Dim smtp As SmtpServer = Nothing
         StartMailDomain(smtp)
         EESettings.VerifierMXSMTPCheck = False
@@ -729,7 +729,7 @@ Public Class ExtractorMailTests
         Assert.False(smtp.Saw("RCPT"))
     End Sub
 
-    '--- E18 send
+    '--- send
 
     ''' <summary>The sender account and template of the settings, sending to the SMTP responder.</summary>
     Private Shared Sub UseAccount(smtp As SmtpServer, password As String)
@@ -743,7 +743,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E18_Sender_SendsTheTemplateToEachRow_SkipsSent_MarksThem_ThenTheMenuRemovesAndResets()
+    Public Sub Sender_SendsTheTemplateToEachRow_SkipsSent_MarksThem_ThenTheMenuRemovesAndResets()
         Dim smtp = Start(New SmtpServer With {.User = "john", .Pass = "secret"})
         UseAccount(smtp, "wrong")
         Dim att = Path.GetTempFileName()
@@ -791,7 +791,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E18_Sender_RefusedLogin_FailsTheRow_AndTheTestMailSaysWhy()
+    Public Sub Sender_RefusedLogin_FailsTheRow_AndTheTestMailSaysWhy()
         Dim smtp = Start(New SmtpServer With {.User = "john", .Pass = "secret"})
         UseAccount(smtp, "wrong")
         Dim texts As New List(Of String)
@@ -814,7 +814,7 @@ Public Class ExtractorMailTests
     End Sub
 
     <Fact>
-    Public Sub E18_SendTestMail_ReachesTheServer()
+    Public Sub SendTestMail_ReachesTheServer()
         Dim smtp = Start(New SmtpServer With {.User = "john", .Pass = "secret"})
         UseAccount(smtp, "secret")
         Dim texts As New List(Of String)

@@ -85,7 +85,7 @@ Public Class ExtractorSearchTests
     End Sub
 
     <Fact>
-    Public Sub E2_WebsiteCrawl_FollowsTheSitesLinks_AndFindsEveryAddress()
+    Public Sub WebsiteCrawl_FollowsTheSitesLinks_AndFindsEveryAddress()
         ServeSite()
         Dim boxes As New List(Of String)
         UI.Run(Sub()
@@ -179,7 +179,7 @@ Public Class ExtractorSearchTests
     End Function
 
     <Fact>
-    Public Sub E3_SearchEngine_AskedThroughTheProxy_ResultPagesAreRead()
+    Public Sub SearchEngine_AskedThroughTheProxy_ResultPagesAreRead()
         Web.Pages("/shop.html") = Page("Contact: orders@rose-nursery.com.", "/deeper.html")
         Web.Pages("/deeper.html") = Page("Hidden: hidden@rose-nursery.com.")
         UseLocalProxy("shop.html")
@@ -202,7 +202,7 @@ Public Class ExtractorSearchTests
     End Sub
 
     <Fact>
-    Public Sub E5_SearchByList_ReadsEveryListedPage()
+    Public Sub SearchByList_ReadsEveryListedPage()
         Web.Pages("/one.html") = Page("Mail one@list-site.com.")
         Web.Pages("/two.html") = Page("Mail two@list-site.com.")
         Web.Pages("/page3.html") = Page("Mail three@list-site.com.")
@@ -235,7 +235,7 @@ Public Class ExtractorSearchTests
     End Sub
 
     <Fact>
-    Public Sub E16_Stop_ParksTheQueue_AndResume_FinishesIt()
+    Public Sub Stop_ParksTheQueue_AndResume_FinishesIt()
         ServeSite()
         UI.Run(Sub()
                    Dim main = ShownMain()
@@ -260,7 +260,7 @@ Public Class ExtractorSearchTests
     End Sub
 
     <Fact>
-    Public Sub E16_QueueMenu_CopiesURL_SavesTheListOfLinks_AndRedownloads()
+    Public Sub QueueMenu_CopiesURL_SavesTheListOfLinks_AndRedownloads()
         Web.Pages("/one.html") = Page("Mail one@list-site.com.")
         Dim file = Path.Combine(Temp, "links.txt")
         Dim clip As String = Nothing

@@ -1,7 +1,7 @@
 Imports ZalveNo
 
 ''' <summary>
-''' The extractor's settings, language menu, registration, welcome window and licence gates (E19).
+''' The extractor's settings, language menu, registration, welcome window and licence gates.
 ''' Each test starts from no saved settings, the English texts, the free licence and the status
 ''' server stand-in on its own port.
 ''' </summary>
@@ -69,7 +69,7 @@ Public Class ExtractorSettingsTests
     End Function
 
     <Fact>
-    Public Sub E19_Settings_OKSavesThem_LoadSettingsReadsThemBack_CancelPutsThemBack()
+    Public Sub Settings_OKSavesThem_LoadSettingsReadsThemBack_CancelPutsThemBack()
         Assert.True(EESettings.WelcomeOnStartup)
         Assert.Equal(7, EESettings.Langs.Count)
         ' Opened twice from the menu: OK after one edit, Cancel after another.
@@ -105,7 +105,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_About_ShowsNameAndVersion_HelpPagesAndInternetOptionsDoNotCrashWithoutABrowser()
+    Public Sub About_ShowsNameAndVersion_HelpPagesAndInternetOptionsDoNotCrashWithoutABrowser()
         Dim texts As New List(Of String), about As New List(Of String)
         UI.Run(Sub()
                    Dim m = NewMain()
@@ -131,7 +131,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Language_EnglishLoads_AMissingFileKeepsTheTexts_EachMenuItemSwitches()
+    Public Sub Language_EnglishLoads_AMissingFileKeepsTheTexts_EachMenuItemSwitches()
         Assert.Equal("Unlicensed version", LCL(103))
         Dim texts As New List(Of String)
         Dim checks As New List(Of String)
@@ -161,7 +161,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Registration_TheStandInRefusesEveryKey_TheKeyIsCleared_TheLicenceStaysFree()
+    Public Sub Registration_TheStandInRefusesEveryKey_TheKeyIsCleared_TheLicenceStaysFree()
         EESettings.sKey = "OLD-KEY"
         Dim texts As New List(Of String)
         Dim caption = ""
@@ -198,7 +198,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Registration_TheSavedKeyIsCheckedAfterTheStart_AndRefused()
+    Public Sub Registration_TheSavedKeyIsCheckedAfterTheStart_AndRefused()
         EESettings.sKey = "SAVED-KEY"
         Dim texts As New List(Of String)
         Dim caption = ""
@@ -221,7 +221,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Welcome_OpensAtTheStartAndFromTheToolbar_EachButtonReachesItsForm_TheStartUpChoiceIsKept()
+    Public Sub Welcome_OpensAtTheStartAndFromTheToolbar_EachButtonReachesItsForm_TheStartUpChoiceIsKept()
         Dim texts As New List(Of String), opened As New List(Of String)
         Dim welcome As Boolean
         UI.Run(Sub()
@@ -255,7 +255,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Licence_FreeIsTheTrial_ExportsAndSendingAskForAKey_TheVerifierOpens()
+    Public Sub Licence_FreeIsTheTrial_ExportsAndSendingAskForAKey_TheVerifierOpens()
         Assert.Equal(CInt(_LicenseType.TypeFreeLicense), CInt(LICENSE_TYPES.LICENSE_TRIAL))
         Assert.Equal(_UpgradeNag.NoUpgrade, ShowUpgradeNag(LICENSE_TYPES.LICENSE_TRIAL, CurrentLicense))
         Assert.Equal(_UpgradeNag.RegistrationReccommended, ShowUpgradeNag(LICENSE_TYPES.LICENSE_TRIAL, _LicenseType.TypeUnregistered))
@@ -273,7 +273,7 @@ Public Class ExtractorSettingsTests
     End Sub
 
     <Fact>
-    Public Sub E19_Licence_LiteGate_AsksToUpgrade_AndOpensNothing()
+    Public Sub Licence_LiteGate_AsksToUpgrade_AndOpensNothing()
         CurrentLicense = _LicenseType.TypeLitePersonalLicense
         Dim texts As New List(Of String), opened As New List(Of String)
         UI.Run(Sub()

@@ -5,12 +5,12 @@ Imports ZalveNo
 ' threads at once (the launcher's and the extractor's) can wait for each other's X events forever.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>The email extractor's start (E1) through its own Main.</summary>
+''' <summary>The email extractor's start through its own Main.</summary>
 <Collection("Extractor")>
 Public Class ExtractorStartTests
 
     <Fact>
-    Public Sub E1_Start_ShowsMainWindowInEnglish_AndFileQuitSavesSettings()
+    Public Sub Start_ShowsMainWindowInEnglish_AndFileQuitSavesSettings()
         ' The only test that runs the extractor's Main: its splash and main window each run a message loop.
         Dim file = Module1.GetAppDataPath() & "\settings.xml"
         If IO.File.Exists(file) Then IO.File.Delete(file)

@@ -3,7 +3,7 @@ Imports Launcher
 Imports common.Translations
 Imports Telerik.WinControls.UI
 
-''' <summary>The launcher's jobs L1 to L7 through its own forms, against the account server stand-in.</summary>
+''' <summary>The launcher's jobs through its own forms, against the account server stand-in.</summary>
 <Collection("Launcher")>
 Public Class LauncherJobTests
     Inherits LauncherFixture
@@ -31,7 +31,7 @@ Public Class LauncherJobTests
     End Function
 
     <Fact>
-    Public Sub L1_L4_SignIn_IsSaved_AndActivationRefusalEndsTheStart()
+    Public Sub SignIn_IsSaved_AndActivationRefusalEndsTheStart()
         ' The only test that runs Main past the sign-in: its splash runs on a pool thread.
         CreateAccount("a@localhost", "pw")
         Assert.Equal({GetText("StartupInternetError", -1), "logins:1"}, RunMain("a@localhost", "pw"))
@@ -42,7 +42,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L4_Activation_MapsEachReply()
+    Public Sub Activation_MapsEachReply()
         CreateAccount("a@localhost", "pw")
         Dim ls As New LoadingStatusClass
         Assert.Equal(ActivationResultEnum.InvalidUserNamePassword, ActivateZalveNo(ls, "a@localhost", "wrong", "H", "PC", "1", Log))
@@ -56,7 +56,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L1_SignInWindow_ChecksFieldsAndCredentials()
+    Public Sub SignInWindow_ChecksFieldsAndCredentials()
         CreateAccount("a@localhost", "pw")
         Dim texts As New List(Of String), result As DialogResult
         UI.Run(Sub()
@@ -78,7 +78,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L2_CreateAccount_ChecksFields_CreatesOnce()
+    Public Sub CreateAccount_ChecksFields_CreatesOnce()
         Dim texts As New List(Of String), result As DialogResult
         UI.Run(Sub()
                    Using f As New FrmCreateAccount
@@ -101,7 +101,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L2_UnknownDomain_AsksFirst_AndNoCancelsTheCreation()
+    Public Sub UnknownDomain_AsksFirst_AndNoCancelsTheCreation()
         Dim texts As New List(Of String)
         UI.Run(Sub()
                    Using f As New FrmCreateAccount
@@ -120,7 +120,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L3_PasswordRecovery_CodeThenNewPassword()
+    Public Sub PasswordRecovery_CodeThenNewPassword()
         CreateAccount("a.b@localhost", "pw")
         Dim console As New IO.StringWriter, texts As New List(Of String), result As DialogResult
         Dim out = System.Console.Out
@@ -155,7 +155,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L5_MainWindow_ShowsAccount_OpensLicences_ChangesAccount()
+    Public Sub MainWindow_ShowsAccount_OpensLicences_ChangesAccount()
         CreateAccount("a@localhost", "pw")
         Settings1.Login = "a@localhost"
         Settings1.Password = "pw"
@@ -192,7 +192,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L6_Licences_ListsNone_AndEachLinkShowsTheRefusal()
+    Public Sub Licences_ListsNone_AndEachLinkShowsTheRefusal()
         CreateAccount("a@localhost", "pw")
         Settings1.Login = "a@localhost"
         Settings1.Password = "pw"
@@ -231,7 +231,7 @@ Public Class LauncherJobTests
     End Sub
 
     <Fact>
-    Public Sub L7_AddKeys_CleansTheList_AndLogsEachRefusal()
+    Public Sub AddKeys_CleansTheList_AndLogsEachRefusal()
         CreateAccount("a@localhost", "pw")
         Settings1.Login = "a@localhost"
         Dim texts As New List(Of String), log As String = "", result As DialogResult
