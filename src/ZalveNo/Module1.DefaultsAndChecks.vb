@@ -507,11 +507,10 @@ Partial Module Module1
     Public Function GetRandom(Min As Integer, Max As Integer) As Integer
         ' One shared Random, seeded once from the system clock, is used by every call.
         Randomize()
-        Dim Generator As System.Random = SharedRandom
         ' The upper bound is exclusive: GetRandom(1, 5) returns 1 to 4. If Max is less than Min,
         ' Next throws.
-        SyncLock Generator
-            Return Generator.Next(Min, Max)
+        SyncLock SharedRandom
+            Return SharedRandom.Next(Min, Max)
         End SyncLock
     End Function
 

@@ -621,8 +621,8 @@ Partial Module Module1
     End Function
     ''' <summary>
     ''' Adds "&amp;sk=about" to a "profile.php?" link. Otherwise it inserts "/about" before the
-    ''' query and collapses the "//" left before "about" into "/". Example: "a/b/?c" becomes "a/b//about?c" and then
-    ''' "a/b/about?c". A link with no "?" is returned unchanged.
+    ''' query and collapses the "//" left before "about" into "/". Example: "a/b/?c" becomes
+    ''' "a/b//about?c" and then "a/b/about?c". A link with no "?" is returned unchanged.
     ''' </summary>
     Public Function MakeAboutSection(s As String) As String
         If InStr(s, "profile.php?") Then

@@ -163,7 +163,7 @@ Public Class frmFileSave
                         ' Percent is (t+1)*100/(entry count), with t starting at 0 and the entry
                         ' count taken from ListEmailsCacheV2. For 100 entries, t=49 gives
                         ' 50*100/100 = 50%. DoEvents lets the label repaint during the loop.
-                        frmExcelWait.Label1.Text = LCL(36) & " " & Int((((t + 1) * 100) / ListEmailsCacheV2.Count)) & "%"
+                        frmExcelWait.Label1.Text = LCL(36) & " " & Int((t + 1) * 100 / ListEmailsCacheV2.Count) & "%"
                         Application.DoEvents()
                         t = t + 1
                     Next
