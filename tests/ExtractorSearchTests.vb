@@ -183,6 +183,7 @@ Public Class ExtractorSearchTests
         Web.Pages("/shop.html") = Page("Contact: orders@rose-nursery.com.", "/deeper.html")
         Web.Pages("/deeper.html") = Page("Hidden: hidden@rose-nursery.com.")
         UseLocalProxy("shop.html")
+        Dim captchas = 0
         UI.Run(Sub()
                    Dim main = ShownMain()
                    OpenDialog(Of frmSESearch)(main.MenuKeywordSearch, Sub(d)
@@ -198,7 +199,25 @@ Public Class ExtractorSearchTests
                    ' Only the checked engines were asked, for the keywords, through the proxy.
                    Assert.Equal({"http://www.bing.com/search?q=rose+nursery", "http://www.google.com/search?q=rose+nursery"}, Proxied().Select(Function(u) u.Substring(0, u.IndexOf("&"))).Distinct().OrderBy(Function(u) u))
                    Assert.Equal(0, Web.Count("/deeper.html"))
-               End Sub, Nothing, 120)
+                   ' Google's address for these keywords reads as a captcha page. The second results
+                   ' page gives no new link, so its captcha is shown; solved, it still gives none.
+                   main.UpdateStatus1()
+                   OpenDialog(Of frmSESearch)(main.MenuKeywordSearch, Sub(d)
+                                                                          d.txtKey.Text = "ipv6 hosting"
+                                                                          For Each itm As ListViewItem In d.lvEngines.Items
+                                                                              itm.Checked = (itm.ImageKey = "Google")
+                                                                          Next
+                                                                          d.btnOK.PerformClick()
+                                                                      End Sub)
+                   Assert.Equal({"orders@rose-nursery.com"}, Results(main))
+                   Assert.Equal(1, captchas)
+               End Sub, Sub(f)
+                         If TypeOf f Is frmCaptcha AndAlso f.Visible AndAlso f.Tag Is Nothing Then
+                             f.Tag = "solved"
+                             captchas += 1
+                             CType(f, frmCaptcha).btnContinue.PerformClick()
+                         End If
+                     End Sub, 120)
     End Sub
 
     <Fact>

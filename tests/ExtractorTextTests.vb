@@ -37,6 +37,8 @@ Public Class ExtractorTextTests
         Assert.Equal("sales@shop.com,info@shop.com", GetEmails("Contact: Sales@Shop.com, sales@shop.com and info@shop.com" & Tail))
         Assert.Equal("office@shop.de", GetEmails("Icons logo@2x.png, script app@3.1.js, mail office@shop.de" & Tail))
         Assert.Equal("", GetEmails("no address here"))
+        ' A candidate without a dot in its domain is passed over, not the end of the scan.
+        Assert.Equal("office@shop.de", GetEmails("Admin root@localhost, mail office@shop.de" & Tail))
         ' An address followed by more than 20 characters near the end of the text.
         Assert.Equal("ab@example.org", GetEmails("Mail ab@example.org, thanks a lot!"))
     End Sub

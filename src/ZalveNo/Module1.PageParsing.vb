@@ -356,12 +356,12 @@ Partial Module Module1
 					Next
 					'got email
 					If uname <> "" And udomain <> "" Then
-						If Not udomain.Contains(".") Then Exit While
+						If Not udomain.Contains(".") Then GoTo NextAt
 						If Len(uname) < 2 Then
-							Exit While
+							GoTo NextAt
 						End If
 						If Len(udomain) < 3 Then
-							Exit While
+							GoTo NextAt
 
 						End If
 						sTemp = (uname & "@" & udomain).ToLower(System.Globalization.CultureInfo.InvariantCulture)
@@ -380,7 +380,9 @@ Partial Module Module1
 						End If
 					End If
 
-					' Resumes the search just after this "@", so every "@" is visited once.
+					' Resumes the search just after this "@", so every "@" is visited once; a
+					' candidate that fails a check comes here too.
+NextAt:
 					f = AtPosition1 + 1
 				End If
 			End While
@@ -401,7 +403,7 @@ Partial Module Module1
 	End Function
 
 	''' <summary>
-	''' Adds each new address to FoundEmails with an empty name and 0. Unlike GetEmails, a candidate
+	''' Adds each new address to FoundEmails with an empty name and 0. As in GetEmails, a candidate
 	''' that fails a check is skipped and scanning goes on. The result is True only if at least one
 	''' progress report was sent.
 	''' </summary>

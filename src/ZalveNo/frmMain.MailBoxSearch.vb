@@ -13,8 +13,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Async Function ParseFBResult(ByVal FBResult As _FBPages, TypeSearch As _TypeFacebookContact2) As Task(Of Integer)
 
-        ' Holds whatever the most recent AddListFacebook2Sub call returned. It is shared by both
-        ' branches and, in the loop, by every iteration.
+        ' Holds what the AddListFacebook2Sub call for the current record returned; in the loop it
+        ' is emptied for each item, so an item that is not added counts nothing.
         Dim Result1 As sSearchEmailsResult
 
         ' The non-short-circuit And evaluates both operands. Neither operand has side effects, so
@@ -63,8 +63,8 @@ Partial Public Class frmMain
                 End If
             End If
 
-            ' With neither filter set, every record is added. Otherwise a record is added only if
-            ' it has the field that the filter requires.
+            ' With neither filter set, every record is added. Otherwise a record is added, once,
+            ' only if it has a field that a filter requires.
             If FBResult.OnlyWithEmail = False And FBResult.OnlyWithPhone = False Then
                 Result1 = Await AddListFacebook2Sub(fbobject)
             Else
@@ -73,7 +73,7 @@ Partial Public Class frmMain
                         Result1 = Await AddListFacebook2Sub(fbobject)
                     End If
                 End If
-                If FBResult.OnlyWithPhone Then
+                If FBResult.OnlyWithPhone AndAlso Not (FBResult.OnlyWithEmail AndAlso fbobject.email <> "") Then
                     If fbobject.phone <> "" Then
                         Result1 = Await AddListFacebook2Sub(fbobject)
                     End If
@@ -87,6 +87,7 @@ Partial Public Class frmMain
             ' Each item gets a fresh record, so no fields carry over from the previous item.
             For Each FBData In FBResult.data
                 Dim FacebookContact As New _FacebookContact2
+                Result1 = New sSearchEmailsResult
                 ' The search type is stored on every record, including on paths where no other
                 ' field is filled in.
                 FacebookContact.type = TypeSearch
@@ -229,7 +230,7 @@ Partial Public Class frmMain
                             Result1 = Await AddListFacebook2Sub(FacebookContact)
                         End If
                     End If
-                    If FBResult.OnlyWithPhone Then
+                    If FBResult.OnlyWithPhone AndAlso Not (FBResult.OnlyWithEmail AndAlso FacebookContact.email <> "") Then
                         If FacebookContact.phone <> "" Then
                             Result1 = Await AddListFacebook2Sub(FacebookContact)
                         End If

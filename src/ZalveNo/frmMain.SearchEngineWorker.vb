@@ -42,6 +42,8 @@ Partial Public Class frmMain
             ' captcha check. A page whose links were all already seen leaves it False, just as an
             ' empty page does.
             Dim NewLinks = False
+            ' The captcha is shown at most once per item: the URL it is checked on does not change.
+            Dim CaptchaShown = False
             ' The download time runs from here to the start of each loop pass. On a pass after a
             ' captcha, it also includes the time the user spent solving it.
             Dim DownloadStartDate = Now
@@ -65,9 +67,9 @@ Partial Public Class frmMain
             Dim DownloadEndDate As DateTime
             Dim DownloadDifference As TimeSpan
 
-            ' Each pass parses DownloadResult.sText. The loop repeats only when no new link was
-            ' queued and IsCaptcha reports a captcha, in which case the text is replaced by the
-            ' page returned from ShowCaptcha.
+            ' Each pass parses DownloadResult.sText. The loop repeats, once at most, when no new
+            ' link was queued and IsCaptcha reports a captcha, in which case the text is replaced
+            ' by the page returned from ShowCaptcha.
             Do
                 DownloadEndDate = Now
                 DownloadDifference = DownloadEndDate.Subtract(DownloadStartDate)
@@ -809,12 +811,12 @@ Partial Public Class frmMain
                     End If
                 End If
 
-                ' The loop ends as soon as any new link was queued. With none, it ends only when
-                ' IsCaptcha on the current URL returns False. Otherwise the captcha page text
-                ' replaces sText and the whole parse runs again, which can repeat while the
-                ' captcha check keeps succeeding.
+                ' The loop ends as soon as any new link was queued. With none, it ends when
+                ' IsCaptcha on the current URL returns False or the captcha was already shown.
+                ' Otherwise the captcha page text replaces sText and the whole parse runs once more.
                 If NewLinks = False Then
-                    If IsCaptcha(yelpthread1.TempTOQ.URL) Then
+                    If Not CaptchaShown AndAlso IsCaptcha(yelpthread1.TempTOQ.URL) Then
+                        CaptchaShown = True
                         ' ShowCaptcha is given the item's URL, a fixed browser user-agent string
                         ' and the proxy used for the download. Its return value is taken as the
                         ' new page text.
